@@ -5,7 +5,7 @@ Public Class Form1
         ' showing the previous page.
         Me.TextBox2.Text = ""
         Dim GSUM As New SumGetCls
-        Me.TextBox2.Text = GSUM.GetPageCode(Me.TextBox1.Text, "GB2312", cookieContainer, False, "", 0, "", "", "", Nothing)
+        Me.TextBox2.Text = GSUM.GetPageCode(Me.TextBox1.Text, "GB2312", HttpTimeout, False, "", 0, "", "", "", Nothing)
     End Sub
 
 

@@ -1,0 +1,2 @@
+Public Class FrmTaskIE
+End Class

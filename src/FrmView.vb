@@ -1,0 +1,2 @@
+Public Class FrmView
+End Class

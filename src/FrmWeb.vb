@@ -1,0 +1,2 @@
+Public Class FrmWeb
+End Class

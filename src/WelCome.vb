@@ -1,0 +1,2 @@
+Public Class WelCome
+End Class
