@@ -1,0 +1,7 @@
+#!/bin/bash
+# Builds the program and the tests, then runs the tests under Mono in a virtual X display.
+set -e
+cd "$(dirname "$0")"
+dotnet build tests/GetAlibaba.Tests -nologo -v q
+export MONO_IOMAP=all LANG=C.UTF-8
+xvfb-run -a -s "-screen 0 1280x1024x24" mono tests/GetAlibaba.Tests/bin/Debug/net48/GetAlibaba.Tests.exe "$@"
