@@ -54,6 +54,7 @@ Public Module Runner
         Worker.Start()
         Worker.Join()
         If Failure IsNot Nothing Then Console.WriteLine(Failure.ToString())
+        Console.WriteLine(If(Failure Is Nothing, "1 passed, 0 failed", "0 passed, 1 failed"))
         ' Worker threads of the program may still run; the verdict is in.
         Environment.Exit(If(Failure Is Nothing, 0, 1))
         Return 0

@@ -20,7 +20,7 @@ Public Class StartupTests
                                Check(Item.SubItems(1).Text = "120" And Item.SubItems(2).Text = "30" And Item.ImageIndex = 0, "waiting task row")
                                Check(Main.Lv_List.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = "完成任务").ImageIndex = 2, "finished task icon")
                                Check(Main.Text.Contains("[试用版]"), "title shows the unregistered state: " & Main.Text)
-                               Main.Close()
+                               Main.退出XToolStripMenuItem.PerformClick()
                            End Sub
         T.Start()
         MyProject.Application.Run(New String() {})
@@ -41,6 +41,32 @@ Public Class StartupTests
         Check(Main.Lv_List.Items.Count = 2 And Main.Lv_List.Items.Cast(Of ListViewItem)().All(Function(I) I.ImageIndex = 2), "only finished tasks")
         Main.ToolStripComboBox1.SelectedItem = "显示未完成任务"
         Check(Main.Lv_List.Items.Count = 1 And Main.Lv_List.Items(0).Text = "甲", "only waiting task")
+        Main.只显示已完成任务BToolStripMenuItem.PerformClick()
+        Check(Main.Lv_List.Items.Count = 2, "context menu: finished tasks")
+        Main.显示全部任务AToolStripMenuItem.PerformClick()
+        Check(Main.Lv_List.Items.Count = 3, "context menu: all tasks")
+    End Sub
+
+    <Test>
+    Public Sub ViewMenuTrayAndAbout()
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        Pump()
+        Main.显示工具栏ToolStripMenuItem.PerformClick()
+        Main.显示状态栏ToolStripMenuItem.PerformClick()
+        Main.显示任务列表ToolStripMenuItem.PerformClick()
+        Main.显示采集列表页数据ToolStripMenuItem.PerformClick()
+        Check(Not Main.ToolStrip1.Visible And Not Main.StatusStrip1.Visible And Main.SplitContainer1.Panel1Collapsed, "toolbar, status bar and task list hidden")
+        Check(IfShowPageList, "list-page data switched on")
+        Main.显示工具栏ToolStripMenuItem.PerformClick()
+        Check(Main.ToolStrip1.Visible, "toolbar shown again")
+        Main.隐藏程序ToolStripMenuItem.PerformClick()
+        Check(Not Main.Visible And Main.Notifyicon.Visible, "hidden to the tray")
+        Main.显示程序ToolStripMenuItem.PerformClick()
+        Check(Main.Visible And Not Main.Notifyicon.Visible, "shown from the tray")
+        Main.关于软件ToolStripMenuItem.PerformClick()
+        Pump()
+        Check(MyProject.Forms.FrmAbout.Visible And MyProject.Forms.FrmAbout.Label1.Text.Contains("试用版"), "About box")
     End Sub
 
     <Test>
