@@ -46,5 +46,6 @@ Public Class DataTests
         Add.Button1.PerformClick()
         Pump()
         Check(Main.Lv_List.Items.Count = 1 And New Cls_Data().AccessData_Search(Db, "pagelist", "", "").Count = 0, "OK replaces it with an empty database")
+        Main.Close()
     End Sub
 End Class
