@@ -208,6 +208,7 @@ Public Class FrmTask
         ' The keyword is the only required input, and it is checked after all filters are mapped.
         If strKey = "" Then
             MessageBox.Show("请输入关键词！", "提示")
+            Button1.Enabled = True
             Exit Sub
         End If
         Dim SoUrl As String

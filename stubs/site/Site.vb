@@ -4,7 +4,8 @@
 ' Every page is built from members.txt and the request, in the markup the program's parsers read:
 ' the 1688 search page and list service, contact, credit and sign-in pages, member web sites, a
 ' Baidu result page and the vendor's changelog.htm.
-' Usage: mono Site.exe <port> [<folder for ca.crt>]; prints "ready" when it listens.
+' Usage: mono Site.exe <port> [<folder for ca.crt> [<pid>]]; prints "ready <ca.crt>" when it
+' listens, then one line per request; with a pid it ends when that process has ended.
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -37,6 +38,20 @@ Module Site
         ServerCert = MakeCertificates(Folder)
         Dim Listener As New TcpListener(IPAddress.Loopback, Port)
         Listener.Start()
+        If args.Length > 2 Then
+            Dim W As New Threading.Thread(Sub()
+                                              Do
+                                                  Threading.Thread.Sleep(1000)
+                                                  Try
+                                                      Process.GetProcessById(CInt(args(2)))
+                                                  Catch ex As ArgumentException
+                                                      Environment.Exit(0)
+                                                  End Try
+                                              Loop
+                                          End Sub)
+            W.IsBackground = True
+            W.Start()
+        End If
         Console.WriteLine("ready " & Path.Combine(Folder, "ca.crt"))
         Console.Out.Flush()
         Do
