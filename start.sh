@@ -2,6 +2,7 @@
 # Builds and starts the program under Mono (in a virtual X display when there is none).
 set -e
 cd "$(dirname "$0")"
+export PATH="$PWD/stubs/shutdown:$PATH"  # the stand-in shutdown: no run powers the machine off
 dotnet build src -nologo -v q
 export MONO_IOMAP=all LANG=C.UTF-8
 cd src/bin/Debug/net48

@@ -193,7 +193,7 @@ Partial Class FrmTimer
         'DateTime_Seconds
         '
         Me.DateTime_Seconds.Location = New System.Drawing.Point(372, 18)
-        Me.DateTime_Seconds.Maximum = New Decimal(New Integer() {23, 0, 0, 0})
+        Me.DateTime_Seconds.Maximum = New Decimal(New Integer() {59, 0, 0, 0})
         Me.DateTime_Seconds.Name = "DateTime_Seconds"
         Me.DateTime_Seconds.Size = New System.Drawing.Size(42, 21)
         Me.DateTime_Seconds.TabIndex = 8

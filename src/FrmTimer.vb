@@ -8,6 +8,7 @@ Public Class FrmTimer
     End Sub
 
     Private Sub FrmTimer_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        LoadXml()
     End Sub
 
     Private Sub ListBox1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
