@@ -72,10 +72,10 @@ Public Class TimerTests
         ' An unregistered copy ends a task that has 100 records at once (the trial limit).
         WriteTask("甲", 0, 200, 100)
         WriteTask("乙", 0, 200, 100)
-        aspcookies = "signed-in"
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
-        Pump()
+        WaitFor(Function() Not MyProject.Forms.FrmIE.WebBrowser1.IsBusy, 10, "the sign-in page")
+        aspcookies = "signed-in"
         Dim T As FrmTimer = OpenTimer("甲", "乙")
         SetTime(T, Now.AddSeconds(4))
         T.IFReturn.Checked = False
