@@ -20,7 +20,7 @@ Public Class FrmSetup
             For Each oFile In oDir.GetFiles
                 If LCase("*" + Path.GetExtension(oFile.FullName)) = "*.xml" Then
                     Dim ab As String
-                    ab = IO.Path.GetDirectoryName(oFile.FullName) & "\" & oFile.Name
+                    ab = Patha & oFile.Name
                     updatexml(ab)
                     ReadXml(ab)
                 End If
@@ -254,6 +254,7 @@ Public Class FrmSetup
                 Exit Sub
             End If
 
+            TabControl.Focus() ' Mono's TabControl fails to remove the page that holds the focus
             TabControl.TabPages.Remove(TabControl.SelectedTab)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "非法操作.012", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -112,6 +112,7 @@ Public Class FrmTask
             Cn.Dispose()
 
 
+            Province.Items.Clear() ' the designer's list, else every province shows twice
             For i = 0 To Pdataview.Count - 1
                 Province.Items.Add(Pdataview.Item(i).Row(1).ToString)
             Next

@@ -48,4 +48,137 @@ Public Class DataTests
         Check(Main.Lv_List.Items.Count = 1 And New Cls_Data().AccessData_Search(Db, "pagelist", "", "").Count = 0, "OK replaces it with an empty database")
         Main.Close()
     End Sub
+
+    <Test>
+    Public Sub NewTaskDialogListsProvincesAndTheirCities()
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        Main.新建任务.PerformClick()
+        Dim Task As FrmTask = MyProject.Forms.FrmTask
+        Pump()
+        Dim Names As String() = Task.Province.Items.Cast(Of Object)().Select(Function(O) O.ToString()).ToArray()
+        Check(Names.Contains("浙江") And Names.Contains("黑龙江") And Names.Length = 31, "31 provinces, each once: " & Names.Length)
+        Task.Province.SelectedItem = "浙江"
+        Pump()
+        Check(Task.City.Items(0) = "所有城市" And Task.City.Items.Contains("杭州") And Task.City.Items.Contains("宁波") And Not Task.City.Items.Contains("广州"), "cities of 浙江: " & Task.City.Items.Count)
+        Main.Close()
+    End Sub
+
+    ''' <summary>A task file with its database: two DataList rows and two pagelist rows (flags 0 and 1).</summary>
+    Private Function TaskWithData(ByVal Name As String, Optional ByVal State As Integer = 0) As String
+        WriteTask(Name, State, 10, 5)
+        IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/" & Name & ".mdb")
+        Dim Db As String = Jet & Dir & "\Data\" & Name & ".mdb"
+        Dim D As New Cls_Data
+        D.AccessData_Save(Db, "DataList", "CompanyName,AlibabaID,MemberType,Email", "'甲公司','a1','诚信通',''")
+        D.AccessData_Save(Db, "DataList", "CompanyName,AlibabaID,MemberType,Email", "'乙公司','b2','免费会员','b@b.cn'")
+        D.AccessData_Save(Db, "pagelist", "company,alibabaid,wangwang,userId", "'甲公司','a1','w1','1'")
+        D.AccessData_Save(Db, "pagelist", "company,alibabaid,wangwang,userId,flag", "'乙公司','b2','w2','2',1")
+        Return Db
+    End Function
+
+    Private Function Row(ByVal Main As FrmSetup, ByVal Name As String) As ListViewItem
+        Return Main.Lv_List.Items.Cast(Of ListViewItem)().FirstOrDefault(Function(I) I.Text = Name)
+    End Function
+
+    <Test>
+    Public Sub ViewTaskDataAndWorkOnItsLists()
+        Dim Db As String = TaskWithData("查看")
+        WriteTask("运行中", 1)
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        Pump()
+        Main.显示采集列表页数据ToolStripMenuItem.PerformClick()
+        Dim Tabs As Integer = Main.TabControl.TabPages.Count
+        Row(Main, "运行中").Selected = True
+        Main.查看数据.PerformClick()
+        Check(Main.TabControl.TabPages.Count = Tabs And Main.TxtBar.Text.Contains("正在运行"), "a running task is refused")
+        Row(Main, "运行中").Selected = False
+        Row(Main, "查看").Selected = True
+        Main.ToolStripMenuItem13.PerformClick()
+        Dim G As FrmGet = Main.TabControl.SelectedTab.Controls.OfType(Of FrmGet)().Single()
+        WaitFor(Function() G.TextBox1.Text.Contains("共有数据 2 条") And G.ListView1.Items.Count = 2, 10, "task data shown")
+        Check(G.DataGridView1.Rows(0).Cells(1).Value = "甲公司" And G.DataGridView1.Rows(1).Cells(12).Value = "b@b.cn", "grid rows from DataList")
+        Check(G.ListView1.Items(0).SubItems(1).Text = "甲公司" And G.ListView1.Items(0).ImageIndex = 0 And G.ListView1.Items(1).ImageIndex = 1, "pagelist rows with state icons")
+        ' Select all, change the state: flag written to pagelist; the reloaded list shows it.
+        G.全选AToolStripMenuItem.PerformClick()
+        G.采集出错CToolStripMenuItem.PerformClick()
+        Check(New Cls_Data().AccessData_Search(Db, "pagelist", "", "flag=2").Count = 2, "flag 2 written")
+        G.等待采集AToolStripMenuItem.PerformClick()
+        Check(New Cls_Data().AccessData_Search(Db, "pagelist", "", "flag=0").Count = 2, "flag 0 written")
+        G.完成采集BToolStripMenuItem.PerformClick()
+        G.重新加载数据DToolStripMenuItem.PerformClick()
+        WaitFor(Function() G.ListView1.Items.Count = 2 AndAlso G.ListView1.Items.Cast(Of ListViewItem)().All(Function(I) I.ImageIndex = 1), 10, "reloaded list shows flag 1")
+        ' Delete the selected grid row from DataList.
+        G.DataGridView1.ClearSelection()
+        G.DataGridView1.Rows(0).Selected = True
+        G.删除选定DToolStripMenuItem.PerformClick()
+        Dim Left As DataView = New Cls_Data().AccessData_Search(Db, "DataList", "", "")
+        Check(Left.Count = 1 AndAlso Left(0)("AlibabaID") = "b2", "row a1 deleted from DataList")
+        ' Close the tab; a running task's tab is not closed.
+        Main.TaskHash.Add(Main.TabControl.SelectedTab.Tag, "查看")
+        G.关闭该任务CToolStripMenuItem.PerformClick()
+        Check(Main.TabControl.TabPages.Count = Tabs + 1 And Shown("此任务在运行"), "running task's tab stays")
+        Main.TaskHash.Clear()
+        G.关闭该任务CToolStripMenuItem.PerformClick()
+        Check(Main.TabControl.TabPages.Count = Tabs, "tab closed")
+        Main.Close()
+    End Sub
+
+    <Test>
+    Public Sub DeleteInitialiseAndMarkTasks()
+        TaskWithData("删除")
+        TaskWithData("初始化")
+        Dim Db As String = TaskWithData("运行中", 1)
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        Pump()
+        Row(Main, "删除").Selected = True
+        Row(Main, "运行中").Selected = True
+        Main.删除任务DToolStripMenuItem.PerformClick()
+        Check(Row(Main, "删除") Is Nothing And Not IO.File.Exists(Dir & "/Task/删除.xml") And Not IO.File.Exists(Dir & "/Data/删除.mdb"), "task file and database deleted")
+        Check(Row(Main, "运行中") IsNot Nothing And IO.File.Exists(Dir & "/Data/运行中.mdb"), "running task left alone")
+        Main.Lv_List.SelectedItems.Clear()
+        Row(Main, "初始化").Selected = True
+        Main.ToolStripMenuItem16.PerformClick()
+        Dim Doc As New Xml.XmlDocument
+        Doc.Load(Dir & "/Task/初始化.xml")
+        Check(Doc("Task")("FinishNum").InnerText = "0" And Row(Main, "初始化").SubItems(2).Text = "0", "counters reset")
+        Check(New Cls_Data().AccessData_Search(Jet & Dir & "\Data\初始化.mdb", "DataList", "", "").Count = 0, "database emptied")
+        Check(New Cls_Data().AccessData_Search(Db, "DataList", "", "").Count = 2, "other database kept")
+        Row(Main, "初始化").Selected = True
+        Main.修改任务为完成状态ToolStripMenuItem.PerformClick()
+        Doc.Load(Dir & "/Task/初始化.xml")
+        Check(Row(Main, "初始化").ImageIndex = 2 And Doc("Task")("TaskState").InnerText = "2", "marked finished")
+        Main.修改任务为停止状态ToolStripMenuItem.PerformClick()
+        Doc.Load(Dir & "/Task/初始化.xml")
+        Check(Row(Main, "初始化").ImageIndex = 0 And Doc("Task")("TaskState").InnerText = "0", "marked waiting")
+        Main.Close()
+    End Sub
+
+    <Test>
+    Public Sub OldTaskIsUpgradedAtStartUp()
+        Dim Db As String = TaskWithData("旧任务")
+        Dim Doc As New Xml.XmlDocument
+        Doc.Load(Dir & "/Task/旧任务.xml")
+        Doc("Task").Attributes("Version").Value = "10.5"
+        Doc("Task").RemoveChild(Doc("Task")("SearchType"))
+        Doc.Save(Dir & "/Task/旧任务.xml")
+        ' An old database: DataList without the five columns.
+        Using Conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Dir & "/Data/旧任务.mdb")
+            Conn.Open()
+            For Each C As String In {"P_RegTime", "C_Experience", "C_Logintime", "C_Wealth", "C_Clubstuff"}
+                Call New Mono.Data.Sqlite.SqliteCommand("alter table DataList drop column " & C, Conn).ExecuteNonQuery()
+            Next
+        End Using
+        Dim D As New Cls_Data
+        Check(D.AccessData_Search(Db, "DataList", "P_RegTime", "") Is Nothing, "old database lacks P_RegTime")
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        Pump()
+        Doc.Load(Dir & "/Task/旧任务.xml")
+        Check(Doc("Task").Attributes("Version").Value = "10.9" And Doc("Task")("SearchType").InnerText = "Co", "task file upgraded")
+        Check(D.AccessData_Search(Db, "DataList", "P_RegTime,C_Experience,C_Logintime,C_Wealth,C_Clubstuff", "").Count = 2, "five columns added")
+        Main.Close()
+    End Sub
 End Class
