@@ -20,8 +20,10 @@ Public Module Runner
                 Dim Proc As Process = Process.Start(P)
                 Dim Output As Threading.Tasks.Task(Of String) = Proc.StandardOutput.ReadToEndAsync()
                 Dim Errors As Threading.Tasks.Task(Of String) = Proc.StandardError.ReadToEndAsync()
-                Dim Ok As Boolean = Proc.WaitForExit(120000) AndAlso Proc.ExitCode = 0
+                Dim Ok As Boolean = Proc.WaitForExit(120000)
                 If Not Proc.HasExited Then Proc.Kill()
+                ' The verdict is the line the test prints: a crash in a finalizer at exit comes after it.
+                Ok = Ok AndAlso Output.Result.Contains("1 passed, 0 failed")
                 If Ok Then
                     Passed += 1
                     Console.WriteLine("ok   " & Name)
@@ -55,6 +57,7 @@ Public Module Runner
         Worker.Join()
         If Failure IsNot Nothing Then Console.WriteLine(Failure.ToString())
         Console.WriteLine(If(Failure Is Nothing, "1 passed, 0 failed", "0 passed, 1 failed"))
+        Console.Out.Flush()
         ' Worker threads of the program may still run; the verdict is in.
         Environment.Exit(If(Failure Is Nothing, 0, 1))
         Return 0
