@@ -142,8 +142,9 @@ Public Class FrmSaveData
                 End If
             End If
         Next
-        Dim RowCount As Integer = MyDataGridView.Rows.Count - 1 '循环总数.
-        For i As Integer = 0 To MyDataGridView.Rows.Count - 1
+        ' Rows.Count - 2 leaves out the grid's empty new-row line, as in ToExcel.
+        Dim RowCount As Integer = MyDataGridView.Rows.Count - 2 '循环总数.
+        For i As Integer = 0 To RowCount
             Dim str2 As String = "" '保存每行的内容.
             For mi As Integer = 0 To MyDataGridView.Columns.Count - 1
                 Dim Str As String = MyDataGridView.Columns(mi).HeaderText

@@ -1,6 +1,7 @@
 ' Stand-in for the Excel host program (there is no COM and no Excel here): only the members
 ' FrmGet.PrintListView and FrmSaveData.ToExcel / SavetoE call. It keeps the cells it is given and
-' writes them into the workbook file on Save / SaveAs as plain tab-separated text.
+' writes them into the workbook file on Save / SaveAs as plain tab-separated text; Open reads such
+' a file (the copied Mode.xls template) back into the first sheet.
 Namespace Global.Excel
     <System.Runtime.InteropServices.ProgId("Excel.Application")>
     Public Class Application
@@ -16,14 +17,23 @@ Namespace Global.Excel
         Private ReadOnly Books As New List(Of Workbook)
 
         Public Function Open(ByVal Filename As String) As Workbook
-            Dim Book As New Workbook With {.FullName = Filename}
-            Book.Worksheets.Add()
-            Books.Add(Book)
+            Dim Lines As String() = IO.File.ReadAllLines(Filename)
+            Dim Book As Workbook = Add()
+            Book.FullName = Filename
+            For r As Integer = 0 To Lines.Length - 1
+                Dim Cols As String() = Lines(r).Split(CChar(vbTab))
+                For c As Integer = 0 To Cols.Length - 1
+                    If Cols(c) <> "" Then Book.Worksheets(1).Cells.Store(r + 1, c + 1, Cols(c))
+                Next
+            Next
             Return Book
         End Function
 
         Public Function Add() As Workbook
-            Return Open("")
+            Dim Book As New Workbook
+            Book.Worksheets.Add()
+            Books.Add(Book)
+            Return Book
         End Function
 
         Public Sub Close()
@@ -81,17 +91,22 @@ Namespace Global.Excel
                 Return Nothing
             End Get
             Set(ByVal value As Object)
-                If Not Values.ContainsKey(RowIndex) Then Values(RowIndex) = New Dictionary(Of Integer, Object)
-                Values(RowIndex)(ColumnIndex) = value
+                ' As in Excel, a leading apostrophe only marks the entry as text.
+                If TypeOf value Is String AndAlso CStr(value).StartsWith("'") Then value = CStr(value).Substring(1)
+                Store(RowIndex, ColumnIndex, value)
             End Set
         End Property
 
-        ''' <summary>Copies a grid's headers and rows from the first cell on.</summary>
+        Friend Sub Store(ByVal RowIndex As Integer, ByVal ColumnIndex As Integer, ByVal Value As Object)
+            If Not Values.ContainsKey(RowIndex) Then Values(RowIndex) = New Dictionary(Of Integer, Object)
+            Values(RowIndex)(ColumnIndex) = Value
+        End Sub
+
+        ''' <summary>Copies a grid's rows (no headers, as with a recordset) from the first cell on.</summary>
         Public Sub CopyFromRecordset(ByVal Data As DataGridView)
             For c As Integer = 0 To Data.ColumnCount - 1
-                Item(1, c + 1) = Data.Columns(c).HeaderText
                 For r As Integer = 0 To Data.Rows.Count - 1
-                    If Not Data.Rows(r).IsNewRow Then Item(r + 2, c + 1) = Data.Rows(r).Cells(c).Value
+                    If Not Data.Rows(r).IsNewRow Then Item(r + 1, c + 1) = Data.Rows(r).Cells(c).Value
                 Next
             Next
         End Sub
