@@ -4,6 +4,7 @@
 # fresh trust store, http_proxy points at the site, and the site ends when the program exits.
 set -e
 cd "$(dirname "$0")"
+export PATH="$PWD/stubs/shutdown:$PATH"  # the stand-in shutdown: no run powers the machine off
 dotnet build src -nologo -v q
 dotnet build stubs/site -nologo -v q
 export MONO_IOMAP=all LANG=C.UTF-8
