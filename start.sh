@@ -10,7 +10,7 @@ dotnet build stubs/site -nologo -v q
 export MONO_IOMAP=all LANG=C.UTF-8
 WORK=$(mktemp -d)
 PORT=${SITE_PORT:-$(python3 -c 'import socket; s=socket.socket(); s.bind(("127.0.0.1", 0)); print(s.getsockname()[1])')}
-mono stubs/site/bin/Debug/net48/Site.exe "$PORT" "$WORK" > "$WORK/site.log" 2>&1 &
+mono stubs/site/bin/Debug/net48/Site.exe "$PORT" "$WORK" $$ > "$WORK/site.log" 2>&1 &
 SITE=$!
 trap 'kill $SITE 2>/dev/null; rm -rf "$WORK"' EXIT
 for i in $(seq 100); do grep -q '^ready' "$WORK/site.log" && break; kill -0 $SITE || { cat "$WORK/site.log"; exit 1; }; sleep 0.2; done
