@@ -686,7 +686,13 @@ Public Class FrmSetup
 
 
     Private Sub Timer_Ckeck_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_Ckeck.Tick
-
+        ' UserCheck clears MyTTrue and re-enables the timer when no reply came: check again, on a
+        ' thread as at start.
+        If MyTTrue Then Exit Sub
+        MyTTrue = True
+        Dim mythread As New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf UserCheck))
+        mythread.IsBackground = True
+        mythread.Start()
     End Sub
     Private Sub UserCheck()
         On Error Resume Next

@@ -81,6 +81,16 @@ Public Class FrmSystem
         Button3.Enabled = Sys_txtProxyAddress.Enabled
     End Sub
 
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
+        ' Fetches the test address through the proxy as entered here, before it is saved.
+        Dim Code As String = New SumGetCls().GetPageCode(Sys_Test_Url.Text, "Default", Sys_HttpTimeout.Value * 1000, True, Sys_txtProxyAddress.Text, Val(Sys_txtProxyPort.Text), Sys_txtUserName.Text, Sys_txtPassword.Text, Sys_txtDomain.Text)
+        If Code <> "" Then
+            MessageBox.Show("代理服务器连接正常，已获取到测试网页。", "测试", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Else
+            MessageBox.Show("无法通过代理服务器获取测试网页，请检查代理设置。", "测试", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+    End Sub
+
     Private Sub FrmSystem_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' A value outside a control's Minimum/Maximum makes setting Value throw. Resume Next then
         ' leaves that control at its designer default and still loads the rest, so an HttpTimeout

@@ -51,6 +51,20 @@ Public Module SiteHelper
         Mod_Main.aspcookies = SignIn()
     End Sub
 
+    ''' <summary>Ids of the processes this test process started whose command line holds the name (from /proc).</summary>
+    Public Function Children(ByVal Name As String) As Integer()
+        Dim Own As String = Process.GetCurrentProcess().Id.ToString()
+        Return IO.Directory.GetDirectories("/proc").Select(Function(D) IO.Path.GetFileName(D)).Where(Function(P) P.All(AddressOf Char.IsDigit)).Where(
+            Function(P)
+                Try
+                    Dim Stat As String = IO.File.ReadAllText("/proc/" & P & "/stat")
+                    Return Stat.Substring(Stat.LastIndexOf(")"c) + 2).Split(" "c)(1) = Own AndAlso IO.File.ReadAllText("/proc/" & P & "/cmdline").Contains(Name)
+                Catch ex As Exception
+                    Return False
+                End Try
+            End Function).Select(Function(P) CInt(P)).ToArray()
+    End Function
+
     Public Function SignIn() As String
         Dim R As Net.HttpWebRequest = Net.WebRequest.Create("https://login.1688.com/member/signin.htm")
         R.Method = "POST"
@@ -112,5 +126,42 @@ Public Class FetchTests
         Task.keywords.Text = "无此商品"
         OK(Task)
         Check(Shown("搜索不到会员数据") And Not MyProject.Forms.FrmTaskAdd.Visible, "no match: message and no task")
+    End Sub
+
+    <Test>
+    Public Sub UpdateCheckAtStartUpOffersTheListedVersionAndStartsTheUpdater()
+        StartSite()
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        WaitFor(Function() Shown("软件有更新版 V11.2"), 20, "the update offer")
+        Dim Checks As Func(Of Integer) = Function() Requests.Where(Function(L) L.Contains("/getalibaba/changelog.htm")).Count()
+        Dim Before As Integer = Checks()
+        WaitFor(Function() Children("AutoUpdate.exe").Length = 1 And Checks() > Before, 30, "AutoUpdate.exe reading changelog.htm")
+        Main.ToolStripMenuItem10.PerformClick()
+        WaitFor(Function() Children("AutoUpdate.exe").Length = 2 And Checks() > Before + 1, 30, "检查更新 starting AutoUpdate.exe")
+        For Each Id As Integer In Children("AutoUpdate.exe")
+            Process.GetProcessById(Id).Kill()
+        Next
+        Main.Close()
+    End Sub
+
+    <Test>
+    Public Sub ProxyTestButtonSaysWhetherAPageCameBack()
+        Dim Port As Integer = StartSite()
+        Environment.SetEnvironmentVariable("http_proxy", Nothing)
+        Dim Sys As FrmSystem = MyProject.Forms.FrmSystem
+        Sys.Show()
+        Sys.TabControl1.SelectedTab = Sys.TabPage2
+        Pump()
+        Sys.Sys_chkUseProxy.Checked = True
+        Sys.Sys_txtProxyAddress.Text = "127.0.0.1"
+        Sys.Sys_txtProxyPort.Text = Port
+        Sys.Sys_Test_Url.Text = "http://www.dalvabex.example/getalibaba/changelog.htm"
+        Sys.Button3.PerformClick()
+        Check(Shown("代理服务器连接正常") And Requested("GET http://www.dalvabex.example/getalibaba/changelog.htm"), "page through the proxy fields ")
+        Sys.Sys_Test_Url.Text = "http://www.dalvabex.example/nothing.htm"
+        Sys.Button3.PerformClick()
+        Check(Shown("无法通过代理服务器获取测试网页"), "no page: says so")
+        Sys.Close()
     End Sub
 End Class
