@@ -13,6 +13,14 @@ Public Class TimerTests
         Return Log
     End Function
 
+    ''' <summary>No site: the program's requests go to a closed local port and fail at once.</summary>
+    Private Sub Offline()
+        Dim Port As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        Port.Start()
+        Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & CType(Port.LocalEndpoint, Net.IPEndPoint).Port)
+        Port.Stop()
+    End Sub
+
     ''' <summary>Opens the timer from the main menu and moves the named tasks to the timed list.</summary>
     Private Function OpenTimer(ByVal ParamArray Names As String()) As FrmTimer
         MyProject.Forms.FrmSetup.任务定时器ToolStripMenuItem1.PerformClick()
@@ -70,6 +78,7 @@ Public Class TimerTests
     Public Sub AllTasksStartAtTheTimeAndTheShutdownFollowsTheirEnd()
         Dim Log As String = StandInShutdown()
         ' An unregistered copy ends a task that has 100 records at once (the trial limit).
+        Offline()
         WriteTask("甲", 0, 200, 100)
         WriteTask("乙", 0, 200, 100)
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
@@ -91,4 +100,39 @@ Public Class TimerTests
         Check(Main.TaskHash.Count = 0 And IO.File.ReadAllLines(Log)(0) = "-h now", "shutdown asked once the tasks ended")
         Main.Close()
     End Sub
+
+    <Test>
+    Public Sub OneByOneStartsEachTaskWhenThePreviousEndsThenShutsDown()
+        Dim Log As String = StandInShutdown()
+        Offline()
+        ' Each task's list is already walked and collected: once started it ends as complete.
+        For Each Name As String In {"甲", "乙"}
+            WriteTask(Name, 0, 1, 0)
+            IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/" & Name & ".mdb")
+            Call New Cls_Data().AccessData_Save("Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\" & Name & ".mdb", "pagelist", "company,alibabaid,wangwang,userId,flag", "'" & Name & "公司','a','w','1',1")
+        Next
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        WaitFor(Function() Not MyProject.Forms.FrmIE.WebBrowser1.IsBusy, 10, "the sign-in page")
+        aspcookies = "signed-in"
+        Dim T As FrmTimer = OpenTimer("甲", "乙")
+        SetTime(T, Now.AddSeconds(2))
+        T.IfShowDown.Checked = True
+        T.CheckBox1.Checked = True
+        T.Button4.PerformClick()
+        Dim State = Function(Name As String) CInt(ReadTask(Name, "TaskState"))
+        WaitFor(Function() Main.TabControl.TabPages.ContainsKey("甲"), 6, "the first task")
+        Check(Not Main.TabControl.TabPages.ContainsKey("乙") And Main.ToolStripStatusLabel1.Text = "任务定时器,共有任务 2 个,已运行 1 个", "only the first task started")
+        WaitFor(Function() Main.TabControl.TabPages.ContainsKey("乙"), 10, "the second task")
+        Check(State("甲") = 2, "the second started after the first had ended")
+        WaitFor(Function() IO.File.Exists(Log), 10, "the shutdown request")
+        Check(State("乙") = 2 And Main.TaskHash.Count = 0 And Main.ToolStripStatusLabel1.Text = "任务定时器中任务已全部运行", "shutdown asked once both tasks ended")
+        Main.Close()
+    End Sub
+
+    Private Function ReadTask(ByVal Name As String, ByVal Node As String) As String
+        Dim Doc As New Xml.XmlDocument
+        Doc.Load(IO.Path.Combine(Dir, "Task", Name & ".xml"))
+        Return Doc("Task")(Node).InnerText
+    End Function
 End Class
