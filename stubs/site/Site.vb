@@ -40,14 +40,10 @@ Module Site
         Listener.Start()
         If args.Length > 2 Then
             Dim W As New Threading.Thread(Sub()
-                                              Do
+                                              Do While Directory.Exists("/proc/" & CInt(args(2)))
                                                   Threading.Thread.Sleep(1000)
-                                                  Try
-                                                      Process.GetProcessById(CInt(args(2)))
-                                                  Catch ex As ArgumentException
-                                                      Environment.Exit(0)
-                                                  End Try
                                               Loop
+                                              Environment.Exit(0)
                                           End Sub)
             W.IsBackground = True
             W.Start()

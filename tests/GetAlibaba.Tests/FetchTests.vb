@@ -17,12 +17,13 @@ Public Module SiteHelper
         Free.Stop()
         Dim Work As String = IO.Path.Combine(IO.Path.GetTempPath(), "site-test-" & Process.GetCurrentProcess().Id)
         Dim Exe As String = IO.Path.GetFullPath(IO.Path.Combine(Dir, "..", "..", "..", "..", "..", "stubs", "site", "bin", "Debug", "net48", "Site.exe"))
-        Dim Info As New ProcessStartInfo("mono", """" & Exe & """ " & Port & " """ & Work & """ " & Process.GetCurrentProcess().Id) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim Info As New ProcessStartInfo("mono", """" & Exe & """ " & Port & " """ & Work & """ " & Process.GetCurrentProcess().Id) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         Site = Process.Start(Info)
         AddHandler Site.OutputDataReceived, Sub(s, e)
                                                 If e.Data IsNot Nothing Then SyncLock Requests : Requests.Add(e.Data) : End SyncLock
                                             End Sub
         Site.BeginOutputReadLine()
+        Site.BeginErrorReadLine()
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e)
                                                             If Not Site.HasExited Then Site.Kill()
                                                             IO.Directory.Delete(Work, True)
@@ -139,9 +140,8 @@ Public Class FetchTests
         WaitFor(Function() Children("AutoUpdate.exe").Length = 1 And Checks() > Before, 30, "AutoUpdate.exe reading changelog.htm")
         Main.ToolStripMenuItem10.PerformClick()
         WaitFor(Function() Children("AutoUpdate.exe").Length = 2 And Checks() > Before + 1, 30, "检查更新 starting AutoUpdate.exe")
-        For Each Id As Integer In Children("AutoUpdate.exe")
-            Process.GetProcessById(Id).Kill()
-        Next
+        Process.Start("kill", String.Join(" ", Children("AutoUpdate.exe"))).WaitForExit()
+        WaitFor(Function() Children("AutoUpdate.exe").Length = 0, 10, "the updaters to end")
         Main.Close()
     End Sub
 
