@@ -133,7 +133,7 @@ Namespace Global.System.Windows.Forms
             Get
                 Dim S As String = Regex.Replace(Html, "<(script|style)\b.*?</\1>|<!--.*?-->", "", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
                 S = Regex.Replace(S, "\s+", " ")
-                S = Regex.Replace(S, "<(br|/p|/div|/tr|/li|/h\d|/table)\b[^>]*>", vbCrLf, RegexOptions.IgnoreCase)
+                S = Regex.Replace(S, "<(br|/p|/div|/tr|/li|/h\d|/table|/d[ltd])\b[^>]*>", vbCrLf, RegexOptions.IgnoreCase)
                 S = Regex.Replace(S, "<[^>]*>", "")
                 Return WebUtility.HtmlDecode(Regex.Replace(S, "( *\r\n *)+", vbCrLf)).Trim()
             End Get

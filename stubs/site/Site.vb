@@ -239,7 +239,7 @@ Module Site
                 Reply(S, "200 OK", ListService(R), Enc, "application/json")
             Else
                 Dim M As Member = FindMember(R.Host.Replace(".1688.com", ""))
-                If M IsNot Nothing AndAlso R.Path = "/page/contactinfo.html" Then
+                If M IsNot Nothing AndAlso (R.Path = "/page/contactinfo.html" OrElse R.Path = "/page/contactinfo.htm") Then
                     Reply(S, "200 OK", ContactPage(M), Enc)
                 ElseIf M IsNot Nothing AndAlso R.Path = "/page/creditdetail.htm" Then
                     Reply(S, "200 OK", CreditPage(M), Enc)
