@@ -79,7 +79,7 @@ Namespace Global.System.Windows.Forms
             If Found.Success Then
                 Try
                     Decoder = Encoding.GetEncoding(Found.Groups(1).Value)
-                Catch ex As ArgumentException
+                Catch ex As Exception
                 End Try
             End If
             Page = Body
