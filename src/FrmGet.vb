@@ -1023,6 +1023,7 @@ Public Class FrmGet
         ' next page.
         If (SoftRegTrue = False Or SumTrue = False) And (GetAllNum > 99 Or count_ListPageGetAlibabaId > 99) Then
             AddItem1("状态2", "未注册(不保存进度)只能采集100条数据,请联示例公司注册（QQ:10001、10002，Email:admin@vendor.example）或登录网址查看注册事宜：http://www.vendor.example")
+            listPageGetOver = True
         Else
 
             PageID += 1

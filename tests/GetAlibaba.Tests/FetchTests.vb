@@ -26,6 +26,9 @@ Public Module SiteHelper
         Site.BeginErrorReadLine()
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e)
                                                             If Not Site.HasExited Then Site.Kill()
+                                                            ' The update offer at start-up (answered OK) starts AutoUpdate.exe, which would hold the runner's pipes.
+                                                            Dim Updaters As Integer() = Children("AutoUpdate.exe")
+                                                            If Updaters.Length > 0 Then Process.Start("kill", String.Join(" ", Updaters)).WaitForExit()
                                                             IO.Directory.Delete(Work, True)
                                                         End Sub
         WaitFor(Function() Requested("ready"), 30, "the site")
@@ -129,6 +132,67 @@ Public Class FetchTests
         Check(Shown("搜索不到会员数据") And Not MyProject.Forms.FrmTaskAdd.Visible, "no match: message and no task")
     End Sub
 
+    ''' <summary>
+    ''' A task for the keyword as FrmTaskAdd writes it, the main window with it selected and signed in
+    ''' (unless Cookie is given); settings: no pause between pages, the list pane shown.
+    ''' </summary>
+    Private Function MainWithTask(ByVal Keyword As String, ByVal AllNum As Integer, Optional ByVal Cookie As String = Nothing) As FrmSetup
+        StartSite()
+        Dim Config As String = IO.File.ReadAllText(Dir & "/Config.xml")
+        IO.File.WriteAllText(Dir & "/Config.xml", Config.Replace("<JianGeTime>70</JianGeTime>", "<JianGeTime>0</JianGeTime>").Replace("<IfShowPageList>False</IfShowPageList>", "<IfShowPageList>True</IfShowPageList>"))
+        Dim P As String = WriteTask(Keyword, 0, AllNum)
+        IO.File.WriteAllText(P, IO.File.ReadAllText(P).Replace("company_search.htm?keywords=test", "company_search.htm?beginPage=1&amp;keywords=" & Uri.EscapeDataString(Keyword)))
+        IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/" & Keyword & ".mdb")
+        Dim Main As FrmSetup = MyProject.Forms.FrmSetup
+        Main.Show()
+        SignedIn()
+        If Cookie IsNot Nothing Then Mod_Main.aspcookies = Cookie
+        Main.Lv_List.Items(0).Selected = True
+        Return Main
+    End Function
+
+    Private Function TaskTab(ByVal Main As FrmSetup) As FrmGet
+        Return Main.TabControl.TabPages.Cast(Of TabPage)().Last().Controls.OfType(Of FrmGet)().First()
+    End Function
+
+    Private Function TaskFile(ByVal Name As String) As String
+        Return IO.File.ReadAllText(Dir & "/Task/" & Name & ".xml")
+    End Function
+
+    <Test>
+    Public Sub CollectionWalksTheListAndContactPagesIntoTheGrid()
+        Dim Main As FrmSetup = MainWithTask("服装", 14)
+        Main.开始.PerformClick()
+        Dim Tab As FrmGet = TaskTab(Main)
+        WaitFor(Function() TaskFile("服装").Contains("<TaskState>2</TaskState>"), 40, "the task to finish")
+        Pump()
+        Dim Rows As DataGridViewRow() = Tab.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(R) Not R.IsNewRow).ToArray()
+        Check(Tab.ListView1.Items.Count = 14 And Rows.Length = 14, "14 members listed and collected: " & Tab.ListView1.Items.Count & "/" & Rows.Length)
+        Check(Requested("startIndex=6") And Requested("excludeCompanyUserIds=") And Not Requested("beginPage=2"), "one list page in two parts")
+        Dim Row As DataGridViewRow = Rows.First(Function(R) R.Cells(2).Value = "gzfz004")
+        Check(String.Join("|", Row.Cells.Cast(Of DataGridViewCell)().Skip(1).Take(14).Select(Function(C) C.Value)) = "广州华通服装有限公司|gzfz004|诚信通会员|胡刚|女士|外贸主管|13410902766|020-86014934|020-87014934|广东省广州市天河区天河路114号|510000||http://www.gzfz004.example.cn/|胡刚004", "contact page parsed: " & String.Join("|", Row.Cells.Cast(Of DataGridViewCell)().Select(Function(C) C.Value)))
+        Check(TaskFile("服装").Contains("<FinishNum>14</FinishNum>") And Main.Lv_List.Items(0).SubItems(2).Text = "14" And Main.Lv_List.Items(0).ImageIndex = 2, "progress in the task file and the list")
+        Check(New Cls_Data().AccessData_Search("Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\服装.mdb", "pagelist", "flag=1", "").Count = 14, "pagelist rows done")
+        Main.Close()
+    End Sub
+
+    <Test>
+    Public Sub UnregisteredCollectionStopsAtTheTrialLimit()
+        Dim Main As FrmSetup = MainWithTask("五金", 110)
+        Dim P As String = Dir & "/Task/五金.xml"
+        IO.File.WriteAllText(P, IO.File.ReadAllText(P).Replace("<FinishNum>0</FinishNum>", "<FinishNum>99</FinishNum>"))
+        Main.开始.PerformClick()
+        Dim Tab As FrmGet = TaskTab(Main)
+        ' It ends as 未注册 (state 0) when the 100th record comes while the list is walked, else as 完成 once the listed rows are done.
+        WaitFor(Function() Not TaskFile("五金").Contains("<TaskState>1</TaskState>"), 60, "the task to stop")
+        Dim Fetched As Func(Of Integer) = Function() Requests.Where(Function(L) L.Contains("contactinfo")).Count()
+        Dim Count As Integer = Fetched()
+        Pump(1500)
+        Check(Fetched() = Count And Val(Split(Split(TaskFile("五金"), "<FinishNum>")(1), "<")(0)) >= 100, "collection stopped past 99 records")
+        Check(Tab.TextBox1.Text.Contains("未注册(不保存进度)只能采集100条数据") And Main.Lv_List.Items(0).ImageIndex <> 1, "trial message, task no longer running")
+        Main.Close()
+    End Sub
+
     <Test>
     Public Sub UpdateCheckAtStartUpOffersTheListedVersionAndStartsTheUpdater()
         StartSite()
@@ -140,8 +204,6 @@ Public Class FetchTests
         WaitFor(Function() Children("AutoUpdate.exe").Length = 1 And Checks() > Before, 30, "AutoUpdate.exe reading changelog.htm")
         Main.ToolStripMenuItem10.PerformClick()
         WaitFor(Function() Children("AutoUpdate.exe").Length = 2 And Checks() > Before + 1, 30, "检查更新 starting AutoUpdate.exe")
-        Process.Start("kill", String.Join(" ", Children("AutoUpdate.exe"))).WaitForExit()
-        WaitFor(Function() Children("AutoUpdate.exe").Length = 0, 10, "the updaters to end")
         Main.Close()
     End Sub
 
