@@ -194,6 +194,35 @@ Public Class FetchTests
     End Sub
 
     <Test>
+    Public Sub CollectionWithoutSessionStopsAndOpensTheLoginWindow()
+        Dim Main As FrmSetup = MainWithTask("服装", 14, "site_session=none")
+        Main.开始.PerformClick()
+        Dim Tab As FrmGet = TaskTab(Main)
+        WaitFor(Function() Tab.TextBox1.Text.Contains("登录超时，或是未登录"), 20, "the login message")
+        Pump()
+        Check(TaskFile("服装").Contains("<TaskState>2</TaskState>") And Main.Lv_List.Items(0).ImageIndex = 3, "task stopped")
+        Check(MyProject.Forms.FrmIE.Visible And MyProject.Forms.FrmIE.txtUrl.Text.StartsWith("https://s.1688.com/company/company_search.htm?beginPage=1"), "login window at the list address: " & MyProject.Forms.FrmIE.txtUrl.Text)
+        Check(Not Requested("contactinfo"), "no contact page fetched")
+        Main.Close()
+    End Sub
+
+    <Test>
+    Public Sub StopCollectionEndsTheThreads()
+        Dim Main As FrmSetup = MainWithTask("五金", 110)
+        Main.开始.PerformClick()
+        Dim Tab As FrmGet = TaskTab(Main)
+        WaitFor(Function() Tab.DataGridView1.Rows.Count > 3, 20, "some records")
+        Main.停止.PerformClick()
+        Check(TaskFile("五金").Contains("<TaskState>0</TaskState>") And Main.Lv_List.Items(0).ImageIndex = 0, "state 0 in the task file and the list")
+        Pump(1500)
+        Dim Fetched As Func(Of Integer) = Function() Requests.Where(Function(L) L.Contains("companySearchBusinessService") Or L.Contains("contactinfo")).Count()
+        Dim Count As Integer = Fetched()
+        Pump(2000)
+        Check(Fetched() = Count And Not Tab.SoTrue, "no page fetched after the stop")
+        Main.Close()
+    End Sub
+
+    <Test>
     Public Sub UpdateCheckAtStartUpOffersTheListedVersionAndStartsTheUpdater()
         StartSite()
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
