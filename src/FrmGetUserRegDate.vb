@@ -36,6 +36,8 @@ Public Class FrmGetUserRegDate
                 Me.ToolStripButton1.Enabled = True
                 Me.ToolStripButton2.Enabled = False
                 Me.Timer1.Enabled = False
+                Me.ToolStripTextBox1.Enabled = True
+                Me.ToolStripTextBox2.Enabled = True
             ElseIf StrType = "显示" Then
                 ' Keeps the list bounded: once it holds more than DataNum rows it starts empty
                 ' again.
@@ -60,6 +62,8 @@ Public Class FrmGetUserRegDate
                 Me.ToolStripButton1.Enabled = True
                 Me.ToolStripButton2.Enabled = False
                 Me.Timer1.Enabled = False
+                Me.ToolStripTextBox1.Enabled = True
+                Me.ToolStripTextBox2.Enabled = True
             Else
                 ' The log is cleared past 25000 characters, because the whole text is rebuilt on
                 ' each append.

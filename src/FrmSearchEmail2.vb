@@ -54,7 +54,8 @@ Public Class FrmSearchEmail2
 
     Private Sub TimerGo_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerGo.Tick
         TimerGo.Enabled = False
-        If Not Strue Then Exit Sub
+        ' Only the running worker's own end starts the next row.
+        If Not Strue Or (Worker IsNot Nothing AndAlso Not Worker.IsDisposed) Then Exit Sub
         If RowInt >= dt.Rows.Count Then
             StopGo()
             ' Icon 6 marks the task as done, FrmSetup.SearchEmailGo then refuses it.

@@ -277,10 +277,10 @@ Public Class SearchEmail
             SaveData(ID, "无")
             AddItem("状态", CompanyNameStr, " 查不到邮件继续下一个会员...", "")
         End If
+        ' Saved: Timer1 no longer abandons the record (and overwrites it with "无") during the pause.
+        StopSearchTrue = True
         If SleepInt > 0 Then
             AddItem("状态", "暂停　" & SleepInt & " 秒后继续下一个会员", "", "")
-            ' This sleep runs on the worker, and Timer1 keeps ticking, so the pause counts toward
-            ' GetEmailMaxTime.
             Thread.Sleep(SleepInt * 1000)
         End If
         ' This must stay last, since it closes the form, which aborts this thread, and restarts
@@ -340,7 +340,7 @@ Public Class SearchEmail
         On Error Resume Next
         n += 1
         TextBox1.Text = n & "/" & GetEmailMaxTime
-        If n > GetEmailMaxTime Then
+        If n > GetEmailMaxTime And Not StopSearchTrue Then
             StopSearchTrue = True
             SaveData(Eid, "无")
             Me.Close()
