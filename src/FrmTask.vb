@@ -112,6 +112,7 @@ Public Class FrmTask
             Cn.Dispose()
 
 
+            Province.Items.Clear() ' the designer's list, else every province shows twice
             For i = 0 To Pdataview.Count - 1
                 Province.Items.Add(Pdataview.Item(i).Row(1).ToString)
             Next
@@ -208,6 +209,7 @@ Public Class FrmTask
         ' The keyword is the only required input, and it is checked after all filters are mapped.
         If strKey = "" Then
             MessageBox.Show("请输入关键词！", "提示")
+            Button1.Enabled = True
             Exit Sub
         End If
         Dim SoUrl As String
