@@ -33,6 +33,8 @@ Public Class EmailTests
                                   {"已有邮箱公司", "http://www.szwj003.example.cn/", "old@example.cn"})
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
+        ' The update check's prompt (the site lists a newer version) is modal: it would swallow clicks.
+        WaitFor(Function() Shown("软件有更新版"), 20, "the update check")
         Pump()
         Main.填补EMailToolStripMenuItem.PerformClick()
         Check(Shown("请选择一个任务") And Not Application.OpenForms.OfType(Of FrmSearchEmail2)().Any(), "no task selected: asks for one")
@@ -43,7 +45,7 @@ Public Class EmailTests
         F.CheckBox2.Checked = True
         F.NumericUpDown1.Value = 0
         F.Button1.PerformClick()
-        Try : WaitFor(Function() Emails(Db)("广州博创五金制品有限公司") <> "<null>", 20, "the first rows") : Catch : Console.WriteLine("DBG " & F.TextBox1.Text & String.Join(vbLf, Requests) & String.Join(vbLf, Messages)) : Throw : End Try
+        WaitFor(Function() Emails(Db)("广州博创五金制品有限公司") <> "<null>", 20, "the first rows")
         GetEmailMaxTime = 2
         WaitFor(Function() Shown("填补Email地址完成"), 20, "the run to finish")
         Dim E As Dictionary(Of String, String) = Emails(Db)
@@ -68,6 +70,8 @@ Public Class EmailTests
         Dim Db As String = LayOut({"宁波金鼎五金制品有限公司", "http://www.nbwj001.example.cn/", Nothing}, {"乙公司", "", Nothing})
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
+        WaitFor(Function() Shown("软件有更新版"), 20, "the update check")
+        Pump()
         Main.Lv_List.Items(0).Selected = True
         Main.填补EMailToolStripMenuItem.PerformClick()
         Dim F As FrmSearchEmail2 = MyProject.Forms.FrmSearchEmail2

@@ -32,13 +32,12 @@ Public Class RegDateTests
     ''' <summary>Past the licence check as an enterprise copy, signed in at the stand-in site.</summary>
     Private Function Enterprise(ByVal Main As FrmSetup) As FrmGetUserRegDate
         ' FrmSetup's Load reads the licence state afresh and its sign-in window takes the cookie the
-        ' browser has (none), so both are set after that.
-        WaitFor(Function() MyProject.Forms.FrmIE.WebBrowser1.Text <> "", 20, "the sign-in page")
-        Pump()
+        ' browser has (none), so both are set after that; its update prompt (modal) is answered first.
+        WaitFor(Function() Shown("软件有更新版"), 20, "the update check")
+        SignedIn()
         SoftRegTrue = True
         SumTrue = True
         SoftRegVer = "企业版"
-        aspcookies = SignIn()
         Main.ToolStripMenuItem17.PerformClick()
         Dim F As FrmGetUserRegDate = MyProject.Forms.FrmGetUserRegDate
         Check(F.ToolStripButton1.Enabled And Not Shown("企业版"), "start enabled")
