@@ -378,6 +378,7 @@ Public Class FrmTask
         ' Button1, is left.
         TabControl1.TabPages.RemoveAt(0)
         TabControl1.TabPages.RemoveAt(0)
+        TabControl1.SelectedIndex = -1 : TabControl1.SelectedIndex = 0 ' Mono leaves the page hidden when the pages before it are removed
         WebBrowser1.Navigate(Application.StartupPath & "\alibabatask.html")
     End Sub
 

@@ -83,9 +83,9 @@ End Module
 
 ''' <summary>Fetching pages through the stand-in site: new search tasks, collection, update check, proxy test.</summary>
 Public Class FetchTests
-    ''' <summary>确定 on FrmTask: its Click handler (Mono leaves the tab that Load keeps hidden, so PerformClick would not fire).</summary>
+    ''' <summary>确定 on FrmTask; PerformClick fires only while the button is shown.</summary>
     Private Sub OK(ByVal Task As FrmTask)
-        GetType(FrmTask).GetMethod("Button1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Task, New Object() {Task.Button1, EventArgs.Empty})
+        Task.Button1.PerformClick()
     End Sub
 
     <Test>
