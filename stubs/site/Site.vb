@@ -281,7 +281,8 @@ Module Site
             "<form id=""login-form"" method=""post"" action=""https://login.1688.com/member/signin.htm"">" &
             "<input type=""hidden"" name=""redirectURL"" value=""" & Esc(Back) & """>" &
             "<input type=""text"" name=""loginId"" id=""loginId"" value=""""><input type=""password"" name=""password"" id=""password"" value="""">" &
-            "<button type=""submit"" id=""submit-btn"">登录</button></form></body></html>"
+            "<button type=""submit"" id=""submit-btn"">登录</button></form>" &
+            "<div class=""tip"">在地址栏输入 https://login.1688.com/member/signin.htm?loginId=会员名&amp;password=密码 后点【浏览】即可登录</div></body></html>"
     End Function
 
     ' Members whose company holds the keyword, in the province and city asked for (either name may
