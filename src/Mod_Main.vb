@@ -98,8 +98,11 @@ Public Module Mod_Main
     End Sub
 
     Public Sub LoadRoot()
-        T_IFDelAlibabaUrl = CBool(ReadText(Application.StartupPath & "\Root.xml", "Root/IFDelAlibabaUrl"))
-        T_IFReNum = CBool(ReadText(Application.StartupPath & "\Root.xml", "Root/IFReNum"))
+        Dim Doc As New XmlDocument()
+        Doc.XmlResolver = Nothing
+        Doc.Load(Application.StartupPath & "\Root.xml")
+        T_IFDelAlibabaUrl = CBool(Doc("Root")("IFDelAlibabaUrl").InnerText)
+        T_IFReNum = CBool(Doc("Root")("IFReNum").InnerText)
     End Sub
 
     Public Sub LoadTaskTimes()
