@@ -47,8 +47,7 @@ Public Class BrowserTests
     Public Sub MemberPageFromTheLeftList()
         StartSite()
         WriteTask("乙")
-        IO.File.Copy(IO.Path.Combine(Dir, "Mode.dll"), IO.Path.Combine(Dir, "Data", "乙.mdb"))
-        Check(New Cls_Data().AccessData_Save("Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\乙.mdb", "pagelist", "company,alibabaid,wangwang,userId,flag", "'宁波金鼎五金制品有限公司','nbwj001','李军001','2200000100037',0") = "OK", "list entry stored")
+        Check(New Cls_Data().AccessData_Save(NewDatabase("乙"), "pagelist", "company,alibabaid,wangwang,userId,flag", "'宁波金鼎五金制品有限公司','nbwj001','李军001','2200000100037',0") = "OK", "list entry stored")
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
         Dim IE As FrmIE = MyProject.Forms.FrmIE

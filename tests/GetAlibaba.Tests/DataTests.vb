@@ -3,18 +3,17 @@ Imports GetAlibaba.My
 
 ''' <summary>The task databases (Jet stand-in on SQLite): new tasks, the task data view and its lists.</summary>
 Public Class DataTests
-    Private Const Jet As String = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source ="
 
     <Test>
     Public Sub OleDbAsTheProgramBindsItIsTheStandIn()
         Dim T As Type = GetType(Cls_Data).GetMethod("GetDataTables_OleDb").GetParameters()(0).ParameterType
         Check(T.Assembly Is GetType(Cls_Data).Assembly, "OleDbConnection comes from " & T.Assembly.FullName)
-        Dim Conn As Object = Activator.CreateInstance(T, Jet & Dir & "\Mode.dll")
+        Dim Conn As Object = Activator.CreateInstance(T, "Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Mode.dll")
         Conn.Open()
         Dim Tables As ArrayList = New Cls_Data().GetDataTables_OleDb(Conn)
         Conn.Close()
         Check(Tables.Contains("DataList") And Tables.Contains("pagelist") And Tables.Count = 2, "template tables: " & String.Join(",", Tables.ToArray()))
-        Check(New Cls_Data().AccessData_Save(Jet & Dir & "\Data\none.mdb", "pagelist", "company", "'x'") <> "OK", "a missing database fails")
+        Check(New Cls_Data().AccessData_Save(Database("none"), "pagelist", "company", "'x'") <> "OK", "a missing database fails")
         Check(Not IO.File.Exists(Dir & "/Data/none.mdb"), "and is not created")
     End Sub
 
@@ -34,7 +33,7 @@ Public Class DataTests
         Pump()
         Check(IO.File.Exists(Dir & "/Task/新任务.xml") And IO.File.Exists(Dir & "/Data/新任务.mdb"), "task file and database written")
         Check(Main.Lv_List.Items.Count = 1 AndAlso Main.Lv_List.Items(0).Text = "新任务" AndAlso Main.Lv_List.Items(0).SubItems(1).Text = "50", "list row added")
-        Dim Db As String = Jet & Dir & "\Data\新任务.mdb"
+        Dim Db As String = Database("新任务")
         Check(New Cls_Data().AccessData_Save(Db, "pagelist", "company,alibabaid,wangwang,userId", "'甲','a','w','1'") = "OK", "database takes a list entry")
         ' The same name again: asks before overwriting; No keeps the old task.
         Add = MyProject.Forms.FrmTaskAdd
@@ -67,8 +66,7 @@ Public Class DataTests
     ''' <summary>A task file with its database: two DataList rows and two pagelist rows (flags 0 and 1).</summary>
     Private Function TaskWithData(ByVal Name As String, Optional ByVal State As Integer = 0) As String
         WriteTask(Name, State, 10, 5)
-        IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/" & Name & ".mdb")
-        Dim Db As String = Jet & Dir & "\Data\" & Name & ".mdb"
+        Dim Db As String = NewDatabase(Name)
         Dim D As New Cls_Data
         D.AccessData_Save(Db, "DataList", "CompanyName,AlibabaID,MemberType,Email", "'甲公司','a1','诚信通',''")
         D.AccessData_Save(Db, "DataList", "CompanyName,AlibabaID,MemberType,Email", "'乙公司','b2','免费会员','b@b.cn'")
@@ -144,7 +142,7 @@ Public Class DataTests
         Dim Doc As New Xml.XmlDocument
         Doc.Load(Dir & "/Task/初始化.xml")
         Check(Doc("Task")("FinishNum").InnerText = "0" And Row(Main, "初始化").SubItems(2).Text = "0", "counters reset")
-        Check(New Cls_Data().AccessData_Search(Jet & Dir & "\Data\初始化.mdb", "DataList", "", "").Count = 0, "database emptied")
+        Check(New Cls_Data().AccessData_Search(Database("初始化"), "DataList", "", "").Count = 0, "database emptied")
         Check(New Cls_Data().AccessData_Search(Db, "DataList", "", "").Count = 2, "other database kept")
         Row(Main, "初始化").Selected = True
         Main.修改任务为完成状态ToolStripMenuItem.PerformClick()

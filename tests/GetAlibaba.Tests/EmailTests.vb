@@ -8,8 +8,7 @@ Public Class EmailTests
     ''' </summary>
     Private Function LayOut(ByVal ParamArray Rows As String()()) As String
         WriteTask("邮箱")
-        Dim Db As String = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\邮箱.mdb"
-        IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/邮箱.mdb")
+        Dim Db As String = NewDatabase("邮箱")
         For Each R As String() In Rows
             Check(New Cls_Data().AccessData_Save(Db, "DataList", "CompanyName,SiteUrl,email", "'" & R(0) & "','" & R(1) & "'," & If(R(2) Is Nothing, "null", "'" & R(2) & "'")) = "OK", "row saved")
         Next

@@ -108,9 +108,7 @@ Public Class ExportTests
     ''' </summary>
     Private Function OpenTask(ByVal Records As Integer) As FrmGet
         WriteTask("导出", 2, Records, Records)
-        Dim Db As String = IO.Path.Combine(Dir, "Data", "导出.mdb")
-        IO.File.Copy(IO.Path.Combine(Dir, "Mode.dll"), Db)
-        Dim Con As String = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Db
+        Dim Con As String = NewDatabase("导出")
         Dim Data As New Cls_Data
         For i As Integer = 1 To Records
             Dim Fields As String() = Row(i).Split(CChar(vbTab)).Skip(1).ToArray()

@@ -142,7 +142,7 @@ Public Class FetchTests
         IO.File.WriteAllText(Dir & "/Config.xml", Config.Replace("<JianGeTime>70</JianGeTime>", "<JianGeTime>0</JianGeTime>").Replace("<IfShowPageList>False</IfShowPageList>", "<IfShowPageList>True</IfShowPageList>"))
         Dim P As String = WriteTask(Keyword, 0, AllNum)
         IO.File.WriteAllText(P, IO.File.ReadAllText(P).Replace("company_search.htm?keywords=test", "company_search.htm?beginPage=1&amp;keywords=" & Uri.EscapeDataString(Keyword)))
-        IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/" & Keyword & ".mdb")
+        NewDatabase(Keyword)
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
         SignedIn()
@@ -172,7 +172,7 @@ Public Class FetchTests
         Dim Row As DataGridViewRow = Rows.First(Function(R) R.Cells(2).Value = "gzfz004")
         Check(String.Join("|", Row.Cells.Cast(Of DataGridViewCell)().Skip(1).Take(14).Select(Function(C) C.Value)) = "广州华通服装有限公司|gzfz004|诚信通会员|胡刚|女士|外贸主管|13410902766|020-86014934|020-87014934|广东省广州市天河区天河路114号|510000||http://www.gzfz004.example.cn/|胡刚004", "contact page parsed: " & String.Join("|", Row.Cells.Cast(Of DataGridViewCell)().Select(Function(C) C.Value)))
         Check(TaskFile("服装").Contains("<FinishNum>14</FinishNum>") And Main.Lv_List.Items(0).SubItems(2).Text = "14" And Main.Lv_List.Items(0).ImageIndex = 2, "progress in the task file and the list")
-        Check(New Cls_Data().AccessData_Search("Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\服装.mdb", "pagelist", "flag=1", "").Count = 14, "pagelist rows done")
+        Check(New Cls_Data().AccessData_Search(Database("服装"), "pagelist", "flag=1", "").Count = 14, "pagelist rows done")
         Main.Close()
     End Sub
 

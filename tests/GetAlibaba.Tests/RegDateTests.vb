@@ -3,7 +3,6 @@ Imports GetAlibaba.My
 
 ''' <summary>Filling in 诚信通 certification dates (FrmGetUserRegDate), an enterprise-edition job.</summary>
 Public Class RegDateTests
-    Private Const Jet As String = "Provider = Microsoft.Jet.OLEDB.4.0;Data Source ="
     ''' <summary>Every text the log box showed (the end of a run replaces it).</summary>
     Private ReadOnly Log As New Text.StringBuilder
 
@@ -13,9 +12,9 @@ Public Class RegDateTests
     ''' </summary>
     Private Function LayOut(ByVal ParamArray Rows As String()()) As FrmSetup
         WriteTask("认证")
-        IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/认证.mdb")
+        Dim Db As String = NewDatabase("认证")
         For Each R As String() In Rows
-            Check(New Cls_Data().AccessData_Save(Jet & Dir & "\Data\认证.mdb", "DataList", "AlibabaID,CompanyName,MemberType,MemberRegDate", "'" & R(0) & "','" & R(1) & "','" & R(2) & "'," & If(R(3) Is Nothing, "null", "'" & R(3) & "'")) = "OK", "row saved")
+            Check(New Cls_Data().AccessData_Save(Db, "DataList", "AlibabaID,CompanyName,MemberType,MemberRegDate", "'" & R(0) & "','" & R(1) & "','" & R(2) & "'," & If(R(3) Is Nothing, "null", "'" & R(3) & "'")) = "OK", "row saved")
         Next
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
@@ -25,7 +24,7 @@ Public Class RegDateTests
 
     ''' <summary>Member to date (null as "&lt;null&gt;").</summary>
     Private Function Dates() As Dictionary(Of String, String)
-        Dim V As DataView = New Cls_Data().AccessData_Search(Jet & Dir & "\Data\认证.mdb", "DataList", "AlibabaID,MemberRegDate", "")
+        Dim V As DataView = New Cls_Data().AccessData_Search(Database("认证"), "DataList", "AlibabaID,MemberRegDate", "")
         Return V.Cast(Of DataRowView)().ToDictionary(Function(R) R(0).ToString, Function(R) If(IsDBNull(R(1)), "<null>", R(1).ToString))
     End Function
 

@@ -108,8 +108,7 @@ Public Class TimerTests
         ' Each task's list is already walked and collected: once started it ends as complete.
         For Each Name As String In {"甲", "乙"}
             WriteTask(Name, 0, 1, 0)
-            IO.File.Copy(Dir & "/Mode.dll", Dir & "/Data/" & Name & ".mdb")
-            Call New Cls_Data().AccessData_Save("Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\" & Name & ".mdb", "pagelist", "company,alibabaid,wangwang,userId,flag", "'" & Name & "公司','a','w','1',1")
+            Call New Cls_Data().AccessData_Save(NewDatabase(Name), "pagelist", "company,alibabaid,wangwang,userId,flag", "'" & Name & "公司','a','w','1',1")
         Next
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()

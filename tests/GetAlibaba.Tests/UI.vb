@@ -96,6 +96,17 @@ Public Module UI
         Return Application.StartupPath & "\Task\" & Name & ".xml"
     End Function
 
+    ''' <summary>An empty task database, a copy of Mode.dll as FrmTaskAdd makes it; returns its connection string.</summary>
+    Public Function NewDatabase(ByVal Name As String) As String
+        IO.File.Copy(IO.Path.Combine(Dir, "Mode.dll"), IO.Path.Combine(Dir, "Data", Name & ".mdb"))
+        Return Database(Name)
+    End Function
+
+    ''' <summary>The connection string the program uses for a task's database.</summary>
+    Public Function Database(ByVal Name As String) As String
+        Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\" & Name & ".mdb"
+    End Function
+
     Public Sub Check(ByVal Condition As Boolean, ByVal Message As String)
         If Not Condition Then Throw New Exception("check failed: " & Message)
     End Sub
