@@ -137,6 +137,7 @@ Public Class FrmSetup
             TxtBar.Text = "该任务正在运行，请先停止。"
             Exit Sub
         End If
+        TabControl.Focus() ' Mono's TabControl fails to show a page added after removing the one that holds the focus
         For Each Temp_oListViewItem In TabControl.TabPages
             If Temp_oListViewItem.Tag = Temp_FilePath Then
                 TabControl.TabPages.Remove(Temp_oListViewItem)
@@ -204,6 +205,7 @@ Public Class FrmSetup
         End If
         Call EditTaskState(Temp_FilePath, "1")
         Dim Temp_oListViewItem As TabPage
+        TabControl.Focus() ' Mono's TabControl fails to show a page added after removing the one that holds the focus
         For Each Temp_oListViewItem In TabControl.TabPages
             If Temp_oListViewItem.Tag = Temp_FilePath Then
                 TabControl.TabPages.Remove(Temp_oListViewItem)
@@ -314,6 +316,8 @@ Public Class FrmSetup
             End If
         End If
         WelCome.Close()
+        Notifyicon.Visible = False
+        End ' a collector thread blocked in a fetch would keep the process alive
     End Sub
 
     Private Sub FrmSetup_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

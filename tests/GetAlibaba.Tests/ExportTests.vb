@@ -18,7 +18,6 @@ Public Class ExportTests
         Check(Lines(0) = " 序号	 公司名称	 旺旺号	 阿里网址", "list headers: " & Lines(0))
         Check(Lines(11) = "11	公司11	旺旺11	https://member11.1688.com/", "11th row: " & Lines(11))
         Check(Lines.Length = 14 AndAlso Lines(12).StartsWith("请联系示例公司注册软件后") AndAlso Lines(13) = Lines(12), "notice after the first rows: " & Lines(12))
-        MyProject.Forms.FrmSetup.Close()
     End Sub
 
     <Test>
@@ -32,7 +31,6 @@ Public Class ExportTests
         Dim Lines As String() = IO.File.ReadAllLines(Path)
         Check(Lines.Length = 3 AndAlso Lines(0) = Header, "grid headers: " & Lines(0))
         Check(Lines(2) = Row(2).Replace("	0	", "	 	"), "second row, 0 as a space: " & Lines(2))
-        MyProject.Forms.FrmSetup.Close()
     End Sub
 
     <Test>
@@ -48,7 +46,6 @@ Public Class ExportTests
         Check(Messages.Where(Function(M) M.Contains("未注册，不能导出！")).Count() = 2, "both refused: " & String.Join(" / ", Messages))
         Check(Not IO.File.Exists(Path), "nothing written")
         Export.Close()
-        MyProject.Forms.FrmSetup.Close()
     End Sub
 
     <Test>
@@ -81,7 +78,6 @@ Public Class ExportTests
             Check(Lines.Length = 3 AndAlso Lines(0) = "公司名称	联系人	电话" AndAlso Lines(2) = "公司2	联系人2	0", Ext & " export: " & String.Join(" / ", Lines))
         Next
         Check(Messages.Where(Function(M) M.Contains("成功导出!")).Count() = 2, "advanced exports done")
-        MyProject.Forms.FrmSetup.Close()
     End Sub
 
     <Test>
@@ -94,7 +90,6 @@ Public Class ExportTests
         Check(View.Visible, "viewer open")
         Dim Expected As String = String.Concat(Header.Split(CChar(vbTab)).Zip(Row(2).Split(CChar(vbTab)), Function(H, V) vbCrLf & H & ":" & V))
         Check(View.TextBox1.Text = Expected, "fields: " & View.TextBox1.Text)
-        MyProject.Forms.FrmSetup.Close()
     End Sub
 
     ''' <summary>The grid row of record N as tab-separated text.</summary>

@@ -53,7 +53,6 @@ Public Class RegDateTests
         Check(F.Visible And Not F.ToolStripButton1.Enabled, "start disabled")
         Check(Shown("此功能只限企业版用户使用"), "enterprise-only message")
         F.Close()
-        Main.Close()
     End Sub
 
     <Test>
@@ -91,7 +90,6 @@ Public Class RegDateTests
         Environment.CurrentDirectory = Dir
         IO.Directory.Delete(Work, True)
         F.Close()
-        Main.Close()
     End Sub
 
     <Test>
@@ -114,6 +112,5 @@ Public Class RegDateTests
         Check(MyProject.Forms.FrmIE.Visible And MyProject.Forms.FrmIE.txtUrl.Text = "https://gzwj002.1688.com/page/creditdetail.htm", "sign-in window at the page")
         Check(Dates()("gzwj002") = "<null>" And F.ToolStripButton1.Enabled And Not F.ToolStripButton2.Enabled And F.ToolStripTextBox2.Enabled, "row left, run ended")
         F.Close()
-        Main.Close()
     End Sub
 End Class

@@ -71,7 +71,6 @@ Public Class TimerTests
         Check(T.ListView1.Items.Count = 1 And T.ListView1.Items(0).Text = "乙", "and left out of the other list")
         Check(Not T.IFReturn.Checked And T.IfShowDown.Checked And T.DateTime_Day.Value.Date = New Date(2030, 5, 6), "the saved options are shown")
         Check(T.DateTime_Hours.Value = 8 And T.DateTime_Minutes.Value = 30 And T.DateTime_Seconds.Value = 45, "the saved time is shown")
-        Main.Close()
     End Sub
 
     <Test>
@@ -98,7 +97,6 @@ Public Class TimerTests
         Check(Main.TabControl.TabPages.ContainsKey("甲") And Main.TabControl.TabPages.ContainsKey("乙"), "both tasks started")
         WaitFor(Function() IO.File.Exists(Log), 5, "the shutdown request")
         Check(Main.TaskHash.Count = 0 And IO.File.ReadAllLines(Log)(0) = "-h now", "shutdown asked once the tasks ended")
-        Main.Close()
     End Sub
 
     <Test>
@@ -126,7 +124,6 @@ Public Class TimerTests
         Check(State("甲") = 2, "the second started after the first had ended")
         WaitFor(Function() IO.File.Exists(Log), 10, "the shutdown request")
         Check(State("乙") = 2 And Main.TaskHash.Count = 0 And Main.ToolStripStatusLabel1.Text = "任务定时器中任务已全部运行", "shutdown asked once both tasks ended")
-        Main.Close()
     End Sub
 
     Private Function ReadTask(ByVal Name As String, ByVal Node As String) As String

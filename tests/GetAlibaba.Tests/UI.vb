@@ -107,6 +107,20 @@ Public Module UI
         Return "Provider = Microsoft.Jet.OLEDB.4.0;Data Source =" & Dir & "\Data\" & Name & ".mdb"
     End Function
 
+    ''' <summary>
+    ''' Clicks an item that is to end the program: the test passes when the process ends in that click
+    ''' and Holds is true then; it fails when the click returns.
+    ''' </summary>
+    Public Sub ClickToEnd(ByVal Item As ToolStripItem, ByVal Holds As Func(Of Boolean))
+        Dim Ending As Boolean = True
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e)
+                                                            If Ending Then Console.WriteLine(If(Holds(), "1 passed, 0 failed", "check failed after the exit"))
+                                                        End Sub
+        Item.PerformClick()
+        Ending = False
+        Throw New Exception("check failed: the program still runs after " & Item.Text)
+    End Sub
+
     Public Sub Check(ByVal Condition As Boolean, ByVal Message As String)
         If Not Condition Then Throw New Exception("check failed: " & Message)
     End Sub
