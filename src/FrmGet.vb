@@ -117,7 +117,7 @@ Public Class FrmGet
         On Error Resume Next
         If TextBox1.InvokeRequired Then
             Dim d As New AddItemCallback(AddressOf AddItem1)
-            Me.Invoke(d, New Object() {[Str], Str2})
+            TextBox1.Invoke(d, New Object() {[Str], Str2})
 
         Else
             Select Case [Str]
@@ -344,7 +344,7 @@ Public Class FrmGet
         On Error Resume Next
         If DataGridView1.InvokeRequired Then
             Dim d As New AddDataCallback(AddressOf AddData)
-            Me.Invoke(d, New Object() {[Str], Str2})
+            DataGridView1.Invoke(d, New Object() {[Str], Str2})
 
         Else
             If [Str] = "完成" Then
@@ -1002,8 +1002,8 @@ Public Class FrmGet
                 Else
                     ' SelectData is True only when the member ID is not yet in pagelist.
                     If SelectData(contact) Then
-                        AddItem1("显示2", _address & "|||" & contact & "|||" & winwin & "|||0")
                         SaveData_PageList(_address, contact, winwin, userID) '保存数据
+                        AddItem1("显示2", _address & "|||" & contact & "|||" & winwin & "|||0|||" & New Cls_Data().AccessData_Search(strConTask, "pagelist", "max(id)", "")(0)(0))
                     End If
                 End If
 
@@ -1062,8 +1062,8 @@ Public Class FrmGet
             AddItem1("状态2", Now & " 已经保存在数据库，过滤重复不再保存。")
         Else
             If SelectData(alibabaid) Then
-                AddItem1("显示2", comName & "|||" & alibabaid & "|||" & wwwd & "|||0")
                 SaveData_PageList(comName, alibabaid, wwwd, userId) '保存数据
+                AddItem1("显示2", comName & "|||" & alibabaid & "|||" & wwwd & "|||0|||" & New Cls_Data().AccessData_Search(strConTask, "pagelist", "max(id)", "")(0)(0))
                 count_ListPageGetAlibabaId += 1
             Else
                 AddItem1("状态2", Now & " " & alibabaid & "已经保存到数据库，过滤重复会员，公司名称：" & comName)
@@ -2142,9 +2142,10 @@ there:
         End If
 
         Dim j As Integer = DataGridView1.RowCount
+        Dim Selected As DataGridViewSelectedRowCollection = DataGridView1.SelectedRows ' removing a row clears the others' selection under Mono
         ' Runs backwards, so RemoveAt does not shift rows not yet visited.
         For i As Integer = j - 1 To 0 Step -1
-            If DataGridView1.Rows(i).Selected Then
+            If Selected.Contains(DataGridView1.Rows(i)) Then
                 ' Column 2 is the member ID, read before the row is removed.
                 Dim Data1 As Object = DataGridView1.Rows(i).Cells(2).Value
                 DataGridView1.Rows.RemoveAt(i)

@@ -45,7 +45,6 @@ Public Class DataTests
         Add.Button1.PerformClick()
         Pump()
         Check(Main.Lv_List.Items.Count = 1 And New Cls_Data().AccessData_Search(Db, "pagelist", "", "").Count = 0, "OK replaces it with an empty database")
-        Main.Close()
     End Sub
 
     <Test>
@@ -60,7 +59,6 @@ Public Class DataTests
         Task.Province.SelectedItem = "浙江"
         Pump()
         Check(Task.City.Items(0) = "所有城市" And Task.City.Items.Contains("杭州") And Task.City.Items.Contains("宁波") And Not Task.City.Items.Contains("广州"), "cities of 浙江: " & Task.City.Items.Count)
-        Main.Close()
     End Sub
 
     ''' <summary>A task file with its database: two DataList rows and two pagelist rows (flags 0 and 1).</summary>
@@ -82,6 +80,11 @@ Public Class DataTests
     <Test>
     Public Sub ViewTaskDataAndWorkOnItsLists()
         Dim Db As String = TaskWithData("查看")
+        Dim Ids As New List(Of String) From {"a1", "b2"}
+        For N As Integer = 3 To 20
+            Ids.Add("id" & N)
+            Call New Cls_Data().AccessData_Save(Db, "DataList", "CompanyName,AlibabaID", "'公司" & N & "','id" & N & "'")
+        Next
         WriteTask("运行中", 1)
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
@@ -93,10 +96,15 @@ Public Class DataTests
         Check(Main.TabControl.TabPages.Count = Tabs And Main.TxtBar.Text.Contains("正在运行"), "a running task is refused")
         Row(Main, "运行中").Selected = False
         Row(Main, "查看").Selected = True
-        Main.ToolStripMenuItem13.PerformClick()
-        Dim G As FrmGet = Main.TabControl.SelectedTab.Controls.OfType(Of FrmGet)().Single()
-        WaitFor(Function() G.TextBox1.Text.Contains("共有数据 2 条") And G.ListView1.Items.Count = 2, 10, "task data shown")
-        Check(G.DataGridView1.Rows(0).Cells(1).Value = "甲公司" And G.DataGridView1.Rows(1).Cells(12).Value = "b@b.cn", "grid rows from DataList")
+        Dim G As FrmGet = Nothing
+        ' Viewed twice: the second view replaces the shown tab; each shows every row with its fields.
+        For Each Time As Integer In {1, 2}
+            Main.ToolStripMenuItem13.PerformClick()
+            G = Main.TabControl.SelectedTab.Controls.OfType(Of FrmGet)().Single()
+            WaitFor(Function() G.TextBox1.Text.Contains("共有数据 20 条") And G.ListView1.Items.Count = 2, 10, "task data shown, view " & Time)
+            Dim Listed As String = String.Join(",", G.DataGridView1.Rows.Cast(Of DataGridViewRow)().Where(Function(R) Not R.IsNewRow).Select(Function(R) R.Cells(2).Value))
+            Check(Listed = String.Join(",", Ids) And G.DataGridView1.Rows(0).Cells(1).Value = "甲公司" And G.DataGridView1.Rows(1).Cells(12).Value = "b@b.cn", "grid rows from DataList, view " & Time & ": " & Listed)
+        Next
         Check(G.ListView1.Items(0).SubItems(1).Text = "甲公司" And G.ListView1.Items(0).ImageIndex = 0 And G.ListView1.Items(1).ImageIndex = 1, "pagelist rows with state icons")
         ' Select all, change the state: flag written to pagelist; the reloaded list shows it.
         G.全选AToolStripMenuItem.PerformClick()
@@ -107,12 +115,12 @@ Public Class DataTests
         G.完成采集BToolStripMenuItem.PerformClick()
         G.重新加载数据DToolStripMenuItem.PerformClick()
         WaitFor(Function() G.ListView1.Items.Count = 2 AndAlso G.ListView1.Items.Cast(Of ListViewItem)().All(Function(I) I.ImageIndex = 1), 10, "reloaded list shows flag 1")
-        ' Delete the selected grid row from DataList.
-        G.DataGridView1.ClearSelection()
+        ' Delete the selected grid rows from the grid and DataList.
+        G.DataGridView1.CurrentCell = G.DataGridView1.Rows(2).Cells(1) ' as clicking row 2 after row 0 with Ctrl
         G.DataGridView1.Rows(0).Selected = True
         G.删除选定DToolStripMenuItem.PerformClick()
-        Dim Left As DataView = New Cls_Data().AccessData_Search(Db, "DataList", "", "")
-        Check(Left.Count = 1 AndAlso Left(0)("AlibabaID") = "b2", "row a1 deleted from DataList")
+        Dim Left As DataView = New Cls_Data().AccessData_Search(Db, "DataList", "", "AlibabaID in ('a1','id3')")
+        Check(Left.Count = 0 And G.DataGridView1.Rows(0).Cells(2).Value = "b2" And G.DataGridView1.Rows(1).Cells(2).Value = "id4", "rows a1 and id3 deleted")
         ' Close the tab; a running task's tab is not closed.
         Main.TaskHash.Add(Main.TabControl.SelectedTab.Tag, "查看")
         G.关闭该任务CToolStripMenuItem.PerformClick()
@@ -120,7 +128,6 @@ Public Class DataTests
         Main.TaskHash.Clear()
         G.关闭该任务CToolStripMenuItem.PerformClick()
         Check(Main.TabControl.TabPages.Count = Tabs, "tab closed")
-        Main.Close()
     End Sub
 
     <Test>
@@ -151,7 +158,6 @@ Public Class DataTests
         Main.修改任务为停止状态ToolStripMenuItem.PerformClick()
         Doc.Load(Dir & "/Task/初始化.xml")
         Check(Row(Main, "初始化").ImageIndex = 0 And Doc("Task")("TaskState").InnerText = "0", "marked waiting")
-        Main.Close()
     End Sub
 
     <Test>
@@ -177,6 +183,5 @@ Public Class DataTests
         Doc.Load(Dir & "/Task/旧任务.xml")
         Check(Doc("Task").Attributes("Version").Value = "10.9" And Doc("Task")("SearchType").InnerText = "Co", "task file upgraded")
         Check(D.AccessData_Search(Db, "DataList", "P_RegTime,C_Experience,C_Logintime,C_Wealth,C_Clubstuff", "").Count = 2, "five columns added")
-        Main.Close()
     End Sub
 End Class

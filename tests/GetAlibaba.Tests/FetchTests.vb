@@ -112,7 +112,6 @@ Public Class FetchTests
         Dim Xml As String = IO.File.ReadAllText(Dir & "/Task/五金.xml")
         Check(Xml.Contains("<AllNum>31</AllNum>") And Xml.Contains("province=%E6%B5%99%E6%B1%9F"), "task file: " & Xml)
         Check(Main.Lv_List.Items.Count = 1 AndAlso Main.Lv_List.Items(0).Text = "五金", "task listed")
-        Main.Close()
     End Sub
 
     <Test>
@@ -173,7 +172,9 @@ Public Class FetchTests
         Check(String.Join("|", Row.Cells.Cast(Of DataGridViewCell)().Skip(1).Take(14).Select(Function(C) C.Value)) = "广州华通服装有限公司|gzfz004|诚信通会员|胡刚|女士|外贸主管|13410902766|020-86014934|020-87014934|广东省广州市天河区天河路114号|510000||http://www.gzfz004.example.cn/|胡刚004", "contact page parsed: " & String.Join("|", Row.Cells.Cast(Of DataGridViewCell)().Select(Function(C) C.Value)))
         Check(TaskFile("服装").Contains("<FinishNum>14</FinishNum>") And Main.Lv_List.Items(0).SubItems(2).Text = "14" And Main.Lv_List.Items(0).ImageIndex = 2, "progress in the task file and the list")
         Check(New Cls_Data().AccessData_Search(Database("服装"), "pagelist", "flag=1", "").Count = 14, "pagelist rows done")
-        Main.Close()
+        Tab.全选AToolStripMenuItem.PerformClick()
+        Tab.采集出错CToolStripMenuItem.PerformClick()
+        Check(New Cls_Data().AccessData_Search(Database("服装"), "pagelist", "", "flag=2").Count = 14, "marks on the collecting tab saved to pagelist")
     End Sub
 
     <Test>
@@ -190,7 +191,6 @@ Public Class FetchTests
         Pump(1500)
         Check(Fetched() = Count And Val(Split(Split(TaskFile("五金"), "<FinishNum>")(1), "<")(0)) >= 100, "collection stopped past 99 records")
         Check(Tab.TextBox1.Text.Contains("未注册(不保存进度)只能采集100条数据") And Main.Lv_List.Items(0).ImageIndex <> 1, "trial message, task no longer running")
-        Main.Close()
     End Sub
 
     <Test>
@@ -203,7 +203,6 @@ Public Class FetchTests
         Check(TaskFile("服装").Contains("<TaskState>2</TaskState>") And Main.Lv_List.Items(0).ImageIndex = 3, "task stopped")
         Check(MyProject.Forms.FrmIE.Visible And MyProject.Forms.FrmIE.txtUrl.Text.StartsWith("https://s.1688.com/company/company_search.htm?beginPage=1"), "login window at the list address: " & MyProject.Forms.FrmIE.txtUrl.Text)
         Check(Not Requested("contactinfo"), "no contact page fetched")
-        Main.Close()
     End Sub
 
     <Test>
@@ -219,7 +218,12 @@ Public Class FetchTests
         Dim Count As Integer = Fetched()
         Pump(2000)
         Check(Fetched() = Count And Not Tab.SoTrue, "no page fetched after the stop")
-        Main.Close()
+        ' 开始 again on the task whose tab is shown: a new tab collects; 退出 while it runs, with the tray icon shown, ends the program.
+        Main.开始.PerformClick()
+        Dim Again As FrmGet = TaskTab(Main)
+        WaitFor(Function() Again.DataGridView1.Rows.Count > 3, 20, "records on the new tab")
+        Main.Notifyicon.Visible = True
+        ClickToEnd(Main.退出XToolStripMenuItem, Function() TaskFile("五金").Contains("<TaskState>0</TaskState>") And Not Main.Notifyicon.Visible)
     End Sub
 
     <Test>
@@ -233,7 +237,6 @@ Public Class FetchTests
         WaitFor(Function() Children("AutoUpdate.exe").Length = 1 And Checks() > Before, 30, "AutoUpdate.exe reading changelog.htm")
         Main.ToolStripMenuItem10.PerformClick()
         WaitFor(Function() Children("AutoUpdate.exe").Length = 2 And Checks() > Before + 1, 30, "检查更新 starting AutoUpdate.exe")
-        Main.Close()
     End Sub
 
     <Test>
