@@ -188,7 +188,7 @@ Public Class SearchEmail
                     Exit Function
                 End If
             Next
-            For Each i0 As String In Split(EmailReURLstr, vbCrLf)
+            For Each i0 As String In Split(Replace(EmailReURLstr, vbCrLf, vbLf), vbLf)
                 If i0 <> "" Then
                     If InStr(str1, i0) > 0 Then
                         CheckUrl = False
@@ -225,6 +225,7 @@ Public Class SearchEmail
                 UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & CompanyNameStr & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
                 AddItem("状态", "以公司名称为关键词查不到邮箱，将以个人姓名为关键词查询:" & UrlStr, "", "")
                 co = cls.GetPageCode(UrlStr, "", HttpTimeout, False, "", 0, "", "", "", Nothing)
+                str = cls.GetEmail(Replace(Replace(Replace(Replace(co.ToLower, "<font color=""#c60a00"">", ""), "</font>", ""), "<em>", ""), "</em>", ""))
             Else
                 co = ""
             End If

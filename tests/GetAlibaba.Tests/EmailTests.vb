@@ -29,7 +29,10 @@ Public Class EmailTests
         Dim Db As String = LayOut({"宁波金鼎五金制品有限公司", "http://www.nbwj001.example.cn/", ""},
                                   {"广州博创五金制品有限公司", "", Nothing},
                                   {"不应答公司", "http://127.0.0.1:" & CType(Hang.LocalEndpoint, Net.IPEndPoint).Port & "/", Nothing},
-                                  {"已有邮箱公司", "http://www.szwj003.example.cn/", "old@example.cn"})
+                                  {"已有邮箱公司", "http://www.szwj003.example.cn/", "old@example.cn"},
+                                  {"深圳天成五金制品有限公司", "http://www.szwj010.example.cn/", Nothing})
+        ' A filter line of 系统选项 (one pattern per line, as Config.xml holds them) skips that site.
+        IO.File.WriteAllText(Dir & "/Config.xml", IO.File.ReadAllText(Dir & "/Config.xml").Replace("/athena/</EmailReURLstr>", "/athena/" & vbLf & "szwj010</EmailReURLstr>"))
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
         ' The update check's prompt (the site lists a newer version) is modal: it would swallow clicks.
@@ -52,7 +55,8 @@ Public Class EmailTests
         Check(Requested("http://www.baidu.com/s") And E("广州博创五金制品有限公司") = "sales@gzwj009.example.cn;", "no site: from the Baidu page: " & E("广州博创五金制品有限公司"))
         Check(E("不应答公司") = "无" And F.TextBox1.Text.Contains("达到最大用时"), "no reply within GetEmailMaxTime: 无")
         Check(E("已有邮箱公司") = "old@example.cn" And Not Requested("szwj003"), "a row with an address is left alone")
-        Check(F.ListView1.Items.Count = 2 AndAlso F.ListView1.Items(0).SubItems(1).Text = "sales@nbwj001.example.cn;", "found addresses listed")
+        Check(E("深圳天成五金制品有限公司") = "sales@szwj010.example.cn;" And Not Requested("www.szwj010"), "a filtered site is not fetched; Baidu gives the address")
+        Check(F.ListView1.Items.Count = 3 AndAlso F.ListView1.Items(0).SubItems(1).Text = "sales@nbwj001.example.cn;", "found addresses listed")
         Dim Doc As New Xml.XmlDocument
         Doc.Load(Dir & "/Task/邮箱.xml")
         Check(Main.Lv_List.Items(0).ImageIndex = 6 And Doc("Task")("TaskState").InnerText = "6" And F.Button1.Enabled, "task marked done")
@@ -60,13 +64,13 @@ Public Class EmailTests
         Main.填补EMailToolStripMenuItem.PerformClick()
         Check(Shown("该任务已经完成邮箱填补工作"), "a done task is refused")
         Hang.Stop()
-        Main.Close()
     End Sub
 
     <Test>
     Public Sub PauseKeepsTheAddressAndStopEndsTheRun()
         StartSite()
-        Dim Db As String = LayOut({"宁波金鼎五金制品有限公司", "http://www.nbwj001.example.cn/", Nothing}, {"乙公司", "", Nothing})
+        ' No web site: only the search by person name (以个人姓名查询) is on.
+        Dim Db As String = LayOut({"宁波金鼎五金制品有限公司", "", Nothing}, {"乙公司", "", Nothing})
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
         WaitFor(Function() Shown("软件有更新版"), 20, "the update check")
@@ -75,6 +79,9 @@ Public Class EmailTests
         Main.填补EMailToolStripMenuItem.PerformClick()
         Dim F As FrmSearchEmail2 = MyProject.Forms.FrmSearchEmail2
         F.NumericUpDown1.Value = 4
+        F.CheckBox2.Checked = True
+        F.CheckBox3.Checked = False
+        F.CheckBox4.Checked = True
         F.Button1.PerformClick()
         ' The pause after a saved address outlasts GetEmailMaxTime: the address stays.
         WaitFor(Function() Emails(Db)("宁波金鼎五金制品有限公司") <> "<null>", 20, "the first row")
@@ -86,6 +93,5 @@ Public Class EmailTests
         Check(Not F.TimerGo.Enabled And F.Button1.Enabled And Emails(Db)("乙公司") = "<null>", "stopped: the next row is not started")
         Check(Not Application.OpenForms.OfType(Of SearchEmail)().Any(), "the worker is closed")
         F.Close()
-        Main.Close()
     End Sub
 End Class
