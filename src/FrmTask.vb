@@ -304,6 +304,7 @@ Public Class FrmTask
 
             End If
         End If
+        Button1.Enabled = True ' usable again after the sign-in prompt
 
 
     End Sub

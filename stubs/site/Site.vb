@@ -247,6 +247,9 @@ Module Site
             Reply(S, "200 OK", BaiduPage(R), Encoding.UTF8)
         ElseIf R.Host = "www.dalvabex.example" AndAlso R.Path = "/getalibaba/changelog.htm" Then
             Reply(S, "200 OK", "<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=utf-8""><title>更新日志</title></head><body><h3>阿里巴巴会员信息采集软件 更新日志</h3><p>最新版本：V<dalvabexsoftver>" & Esc(Version) & "</dalvabexsoftver></p></body></html>", Encoding.UTF8)
+        ElseIf R.Host = "www.dalvabex.example" AndAlso R.Path = "/users/software_reg.asp" Then
+            ' The vendor's registration service is a licence server: its stand-in issues no key.
+            Reply(S, "200 OK", "<html><head><meta http-equiv=""Content-Type"" content=""text/html; charset=utf-8""><title>软件注册</title></head><body><h3>软件注册</h3><p>软件：" & Esc(Param(R.Query, "Software")) & "</p><p>版本：" & Esc(Param(R.Query, "SoftVer")) & "</p><p>用户名：" & Esc(Param(R.Query, "username")) & "</p><p>机器码：" & Esc(Param(R.Query, "RegCode")) & "</p><p>本站不签发注册码，软件仍为未注册版。</p></body></html>", Encoding.UTF8)
         Else
             Dim M As Member = Members.Find(Function(X) X.WebSite <> "" AndAlso New Uri(X.WebSite).Host = R.Host)
             If M IsNot Nothing AndAlso (R.Path = "/" OrElse R.Path = "/index.htm") Then

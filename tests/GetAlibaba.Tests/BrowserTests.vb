@@ -37,8 +37,9 @@ Public Class BrowserTests
         For Each Item As ToolStripItem In {Main.SoftRegRToolStripMenuItem, Main.ToolReg}
             Item.PerformClick()
             Dim Web As FrmWeb = MyProject.Forms.FrmWeb
-            WaitFor(Function() Web.WebBrowser1.Url IsNot Nothing, 20, "registration page")
+            WaitFor(Function() Web.WebBrowser1.Text.Contains("软件注册"), 20, "registration page")
             Check(Web.Visible And Web.WebBrowser1.Url.AbsoluteUri.StartsWith("http://www.dalvabex.example/users/software_reg.asp?") And Web.WebBrowser1.Url.Query.EndsWith("&RegCode=" & Mod_Main.S_UserCode) And Mod_Main.S_UserCode <> "", Item.Text & ": " & Web.WebBrowser1.Url.ToString)
+            Check(Web.WebBrowser1.Text.Contains("机器码：" & Mod_Main.S_UserCode) And Web.WebBrowser1.Text.Contains("版本：个人版") And Web.WebBrowser1.Text.Contains("不签发注册码") And Not SoftRegTrue, "the page shows the machine code and issues no key: " & Web.WebBrowser1.Text)
             Web.Close()
         Next
     End Sub

@@ -121,11 +121,8 @@ Public Class FetchTests
         Task.Show()
         Task.keywords.Text = "五金"
         OK(Task)
-        Check(Shown("请登录阿里巴巴网站后，再使用新建任务功能") And MyProject.Forms.FrmIE.Visible, "no session: login prompt")
+        Check(Shown("请登录阿里巴巴网站后，再使用新建任务功能") And MyProject.Forms.FrmIE.Visible And Task.Button1.Enabled, "no session: login prompt, 确定 usable")
         Mod_Main.aspcookies = SignIn()
-        Task.Close()
-        Task = MyProject.Forms.FrmTask
-        Task.Show()
         Task.keywords.Text = "无此商品"
         OK(Task)
         Check(Shown("搜索不到会员数据") And Not MyProject.Forms.FrmTaskAdd.Visible, "no match: message and no task")
