@@ -199,6 +199,18 @@ Public Class SearchEmail
             CheckUrl = True
         End If
     End Function
+    ''' <summary>
+    ''' The addresses on a Baidu result page. Highlight tags are stripped so an address broken up by
+    ''' them reads as one string for GetEmail.
+    ''' </summary>
+    Private Function BaiduEmail(ByVal co As String) As String
+        co = Replace(co.ToLower, "<font color=#C60A00>", "")
+        co = Replace(co, "<font color=""#c60a00"">", "")
+        co = Replace(co, "</font>", "")
+        co = Replace(co, "<em>", "")
+        co = Replace(co, "</em>", "")
+        Return New SumGetCls().GetEmail(co)
+    End Function
     Private Sub SearchToBaidu(ByVal ID As Integer, ByVal CompanyNameStr As String)
         On Error Resume Next
         Dim UrlStr As String
@@ -211,21 +223,14 @@ Public Class SearchEmail
         Else
             co = ""
         End If
-        ' Highlight tags are stripped so an address broken up by them reads as one string for
-        ' GetEmail.
-        co = Replace(co.ToLower, "<font color=#C60A00>", "")
-        co = Replace(co, "<font color=""#c60a00"">", "")
-        co = Replace(co, "</font>", "")
-        co = Replace(co, "<em>", "")
-        co = Replace(co, "</em>", "")
         Dim str As String = ""
-        str = cls.GetEmail(co)
+        str = BaiduEmail(co)
         If str = "" Then
             If IFSearchLinkMan Then
                 UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & CompanyNameStr & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
                 AddItem("状态", "以公司名称为关键词查不到邮箱，将以个人姓名为关键词查询:" & UrlStr, "", "")
                 co = cls.GetPageCode(UrlStr, "", HttpTimeout, False, "", 0, "", "", "", Nothing)
-                str = cls.GetEmail(Replace(Replace(Replace(Replace(co.ToLower, "<font color=""#c60a00"">", ""), "</font>", ""), "<em>", ""), "</em>", ""))
+                str = BaiduEmail(co)
             Else
                 co = ""
             End If
