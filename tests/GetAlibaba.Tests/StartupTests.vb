@@ -20,7 +20,7 @@ Public Class StartupTests
                                Check(Item.SubItems(1).Text = "120" And Item.SubItems(2).Text = "30" And Item.ImageIndex = 0, "waiting task row")
                                Check(Main.Lv_List.Items.Cast(Of ListViewItem)().First(Function(I) I.Text = "完成任务").ImageIndex = 2, "finished task icon")
                                Check(Main.Text.Contains("[试用版]"), "title shows the unregistered state: " & Main.Text)
-                               ClickToEnd(Main.退出XToolStripMenuItem, Function() SawSplash)
+                               ClickToEnd(Main.ToolStripMenuItem8, Function() SawSplash)
                            End Sub
         T.Start()
         MyProject.Application.Run(New String() {})

@@ -114,7 +114,12 @@ Public Module UI
     Public Sub ClickToEnd(ByVal Item As ToolStripItem, ByVal Holds As Func(Of Boolean))
         Dim Ending As Boolean = True
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub(s, e)
-                                                            If Ending Then Console.WriteLine(If(Holds(), "1 passed, 0 failed", "check failed after the exit"))
+                                                            If Not Ending Then Return
+                                                            ' The runtime's finalizers dispose the forms after this: a thread that cannot dispose one now would hang the exit.
+                                                            Dim Left As New Form
+                                                            Dim Disposer As New Threading.Thread(AddressOf Left.Dispose) With {.IsBackground = True}
+                                                            Disposer.Start()
+                                                            Console.WriteLine(If(Not Disposer.Join(5000), "check failed: the exit hangs", If(Holds(), "1 passed, 0 failed", "check failed after the exit")))
                                                         End Sub
         Item.PerformClick()
         Ending = False
