@@ -586,9 +586,9 @@ Public Class FrmGet
     ''' <summary>
     ''' Stores one list entry. Single quotes are doubled for the Jet text literal. Any result other
     ''' than "OK" is taken as a task database that no longer fits: collection stops and the user is
-    ''' told to recreate the task. Exceptions are swallowed.
+    ''' told to recreate the task. Exceptions are swallowed. Returns the entry's pagelist id.
     ''' </summary>
-    Private Sub SaveData_PageList(ByVal _Company As String, ByVal _AlibabaID As String, ByVal _wangwang As String, ByVal _userId As String)
+    Private Function SaveData_PageList(ByVal _Company As String, ByVal _AlibabaID As String, ByVal _wangwang As String, ByVal _userId As String) As String
         Try
 
             Dim cData As New Cls_Data
@@ -603,11 +603,12 @@ Public Class FrmGet
                 AddItem1("完成", "")
                 MessageBox.Show("因阿里网站改版，软件升级完成后，需重新建立任务，才可以继续采集数据。")
             End If
+            SaveData_PageList = cData.AccessData_Search(strConTask, "pagelist", "max(id)", "")(0)(0)
         Catch ex As Exception
 
         End Try
 
-    End Sub
+    End Function
 
     '加载数据
     Private Sub LoadData()
@@ -1002,8 +1003,8 @@ Public Class FrmGet
                 Else
                     ' SelectData is True only when the member ID is not yet in pagelist.
                     If SelectData(contact) Then
-                        SaveData_PageList(_address, contact, winwin, userID) '保存数据
-                        AddItem1("显示2", _address & "|||" & contact & "|||" & winwin & "|||0|||" & New Cls_Data().AccessData_Search(strConTask, "pagelist", "max(id)", "")(0)(0))
+                        Dim PageId As String = SaveData_PageList(_address, contact, winwin, userID) '保存数据
+                        AddItem1("显示2", _address & "|||" & contact & "|||" & winwin & "|||0|||" & PageId)
                     End If
                 End If
 
@@ -1062,8 +1063,8 @@ Public Class FrmGet
             AddItem1("状态2", Now & " 已经保存在数据库，过滤重复不再保存。")
         Else
             If SelectData(alibabaid) Then
-                SaveData_PageList(comName, alibabaid, wwwd, userId) '保存数据
-                AddItem1("显示2", comName & "|||" & alibabaid & "|||" & wwwd & "|||0|||" & New Cls_Data().AccessData_Search(strConTask, "pagelist", "max(id)", "")(0)(0))
+                Dim PageId As String = SaveData_PageList(comName, alibabaid, wwwd, userId) '保存数据
+                AddItem1("显示2", comName & "|||" & alibabaid & "|||" & wwwd & "|||0|||" & PageId)
                 count_ListPageGetAlibabaId += 1
             Else
                 AddItem1("状态2", Now & " " & alibabaid & "已经保存到数据库，过滤重复会员，公司名称：" & comName)
