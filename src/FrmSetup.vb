@@ -317,6 +317,9 @@ Public Class FrmSetup
         End If
         WelCome.Close()
         Notifyicon.Visible = False
+        For Each F As Form In New ArrayList(Application.OpenForms) ' left to the finalizer, Mono's tool-strip hosts throw at the exit
+            F.Dispose()
+        Next
         End ' a collector thread blocked in a fetch would keep the process alive
     End Sub
 

@@ -119,7 +119,14 @@ Public Module UI
                                                             Dim Left As New Form
                                                             Dim Disposer As New Threading.Thread(AddressOf Left.Dispose) With {.IsBackground = True}
                                                             Disposer.Start()
-                                                            Console.WriteLine(If(Not Disposer.Join(5000), "check failed: the exit hangs", If(Holds(), "1 passed, 0 failed", "check failed after the exit")))
+                                                            If Not Disposer.Join(5000) Then
+                                                                Console.WriteLine("check failed: the exit hangs")
+                                                            ElseIf Application.OpenForms.Count > 0 Then
+                                                                ' A form left open is disposed by the finalizer, where Mono's tool-strip hosts throw.
+                                                                Console.WriteLine("check failed: the exit leaves " & Application.OpenForms.Count & " forms open")
+                                                            Else
+                                                                Console.WriteLine(If(Holds(), "1 passed, 0 failed", "check failed after the exit"))
+                                                            End If
                                                         End Sub
         Item.PerformClick()
         Ending = False
