@@ -94,12 +94,12 @@ Public Class Cls_Data
             Dim strSql As String
             strSql = "select * from [" & _TableName & "] where (" & WhereStr & ")"
             Dim objCommand As New System.Data.OleDb.OleDbCommand(strSql, connection)
-            Dim objValue As String = objCommand.ExecuteScalar
+            Dim objValue As Object = objCommand.ExecuteScalar
             objCommand.Dispose()
             strSql = Nothing
             connection.Close()
             connection.Dispose()
-            If objValue = "" Then
+            If objValue Is Nothing Then ' no matching row
                 Return False
             Else
                 Return True

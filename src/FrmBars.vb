@@ -199,6 +199,9 @@ Public Class FrmBars
             If Dir(OldFileName1) <> "" Then
                 Exit Sub
             End If
+            ' The database is copied from the Mode.dll template first, so a failed copy leaves no
+            ' XML or list entry behind.
+            FileCopy(System.Windows.Forms.Application.StartupPath & "\Mode.dll", DbPath)
             Dim writer As New Xml.XmlTextWriter(OldFileName1, Nothing)
             writer.Formatting = Xml.Formatting.Indented
             writer.WriteStartDocument()
@@ -240,9 +243,6 @@ Public Class FrmBars
             ListItemX1.SubItems.Add(SoURL1)
             ListItemX1.SubItems.Add("True")
             ListItemX1.Tag = OldFileName1
-            ' The database is copied from the Mode.dll template last. If the copy fails, the XML
-            ' and list entry already exist while failure is reported.
-            FileCopy(System.Windows.Forms.Application.StartupPath & "\Mode.dll", DbPath)
             AddItem("显示", "  建立任务成功！" & vbCrLf)
         Catch ex As Exception
             AddItem("显示", "  建立任务失败！" & ex.Message & vbCrLf)

@@ -75,7 +75,7 @@ Public Class FrmGet
             Case "utf32"
                 byStr = System.Text.Encoding.UTF32.GetBytes(strParameter)
             Case "big5"
-                byStr = System.Text.Encoding.BigEndianUnicode.GetBytes(strParameter)
+                byStr = System.Text.Encoding.GetEncoding("big5").GetBytes(strParameter)
             Case Else
                 byStr = System.Text.Encoding.Default.GetBytes(strParameter)
         End Select
@@ -88,7 +88,7 @@ Public Class FrmGet
                 If (byTemp = 32) Then
                     StrReturn = StrReturn + "+"
                 Else
-                    strHex = Hex(byTemp)
+                    strHex = Hex(byTemp).PadLeft(2, "0"c)
                     StrReturn = StrReturn & "%" & strHex
                 End If
             End If
@@ -469,6 +469,7 @@ Public Class FrmGet
     Private Sub ReadDataPageList()
 
         Try
+Poll:
             If SoTrue = False Then
                 AddItem1("状态", vbCrLf & Now & " 停止采集。")
                 Exit Sub
@@ -480,7 +481,7 @@ Public Class FrmGet
 
             dv.Sort = "id asc"
             ' No pending rows. It finishes when this session's count has reached AllNum or the
-            ' list walk is over; otherwise it checks again at once, with no pause.
+            ' list walk is over; otherwise it checks again after a second.
             If dv.Count = 0 Then
                 dv.Dispose()
                 If GetInfoNum >= XML_AllNum Then
@@ -493,8 +494,8 @@ Public Class FrmGet
                         AddItem1("完成", Now & " " & XML_TaskName & " 列表页数据、详细数据采集完成")
                         Exit Sub
                     Else
-                        ReadDataPageList()
-                        Exit Sub
+                        Threading.Thread.Sleep(1000)
+                        GoTo Poll
                     End If
                 End If
             End If
@@ -741,12 +742,13 @@ Public Class FrmGet
             OpenWebNum = 0
 
         End If
-        ' ErrNum goes back to 0 only in SearchInfo once a contact page has been parsed. Eleven
-        ' calls in a row without that stop the task as unreachable.
+        ' ErrNum goes back to 0 in SearchInfo once a contact page has been parsed, and in SearchList
+        ' once an HTML list page held entries. Eleven calls in a row without that stop the task as
+        ' unreachable.
         ErrNum += 1
         If ErrNum > 10 Then '连续10页，出现获取不到话，就报错
             AddItem1("无法访问", "连续访问10页,获取不到内容而停止.请检查网络访问是否正常?")
-            TaskTimeTrue()
+            TextBox1.Invoke(New MethodInvoker(AddressOf TaskTimeTrue))
         End If
     End Sub
 
@@ -890,10 +892,10 @@ Public Class FrmGet
 
             strArray = Split(StrCode, D_part)
 
-            ' A second reply without any record marker ends the walk here, and listPageGetOver
-            ' stays False.
+            ' A second reply without any record marker ends the walk here.
             If UBound(strArray) = 0 Then
                 AddItem1("状态2", Now & " 列表采集完成，获取下一层出错，无法访问列表页，最后一页网址：" & NextUrl & vbCrLf)
+                listPageGetOver = True
                 Exit Sub
             End If
 
@@ -955,16 +957,17 @@ Public Class FrmGet
 
             If UBound(Ddivice) = 0 Then
                 AddItem1("状态2", Now & " 列表采集完成，获取下一层出错，无法访问列表页，最后一页网址：" & NextUrl & vbCrLf)
+                listPageGetOver = True
                 Exit Sub
             End If
 
-            Dim i As Integer
+            Dim i As Integer = 1
             Dim codeLast As Integer = UBound(Ddivice)
             If InfoID > 1 And InfoID < codeLast Then
                 i = InfoID + 1
             End If
 
-            For i = 0 To codeLast
+            For i = i To codeLast
 
                 If SoTrue = False Then
                     Exit Sub
@@ -1016,6 +1019,7 @@ Public Class FrmGet
             Next
 
 
+            ErrNum = 0
             OpenWeb()
 
         End If
@@ -1028,6 +1032,7 @@ Public Class FrmGet
         Else
 
             PageID += 1
+            InfoID = 0
             SearchList(PageUrl, _spm, _requestId, _sessionId)
         End If
     End Sub
@@ -1590,6 +1595,7 @@ Public Class FrmGet
         Temp = Replace(Temp, "-", " ")
         Dim Temp_Str As String = ""
         Dim PhoneList() As String = Split(Temp, " ")
+        If UBound(PhoneList) = 1 Then PhoneList = Split(" " & Temp, " ") ' no country code: area code and number
         Dim QH As String = PhoneList(1)
         Dim HM As String = PhoneList(2)
 
@@ -1843,7 +1849,7 @@ there:
 
         For row As Integer = 0 To intRows
             For q As Integer = 0 To Me.DataGridView1.ColumnCount - 1
-                Dim vv As String = Me.DataGridView1.Rows(row).Cells(q).Value.ToString
+                Dim vv As String = Convert.ToString(Me.DataGridView1.Rows(row).Cells(q).Value)
                 ' Cells holding "0" are written as a single space.
                 If vv = "0" Then
                     sheet.Cells(row + 2, q + 1) = " "
@@ -1855,6 +1861,7 @@ there:
         Next
         book.Save()
         app.Workbooks.Close()
+        app.Quit()
 
         app.Visible = False
         app = Nothing

@@ -97,7 +97,7 @@ Public Class FrmGetUserRegDate
             TextBox1.Text = "开始 " & Now
             Me.Timer1.Enabled = True
             ' Strue is the stop flag. The worker reads it once per member, so the page in progress
-            ' and any running pause finish first.
+            ' and any running pause finish first, unless a new start ends that worker below.
             Strue = True
 
             h = 0 : m = 0 : s = 0
@@ -105,6 +105,8 @@ Public Class FrmGetUserRegDate
             ToolStripButton2.Enabled = True
             ToolStripTextBox1.Enabled = False
             ToolStripTextBox2.Enabled = False
+            ' A worker stopped during a page or a pause has not seen Strue yet: it ends here.
+            If T IsNot Nothing AndAlso T.IsAlive Then T.Abort()
             T = New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf LoadData))
             T.IsBackground = True
             T.Start()
@@ -132,7 +134,7 @@ Public Class FrmGetUserRegDate
         dv.Table = dt
         Dim i As Integer
         For i = 0 To dv.Count - 1
-            If Strue = False Then Exit Sub
+            If Strue = False Then myConn.Close() : Exit Sub
             Dim ID As String = ""
             Dim UserName As String = ""
             Dim AlibabaID As String = ""
@@ -162,12 +164,14 @@ Public Class FrmGetUserRegDate
             If InStr(PageCode, "<div id=""msgTip"">1688/淘宝会员（仅限会员名）请在此登录</div>") > 0 Then
                 AddItem("登录", "", Cominfourl, "")
                 Strue = False
+                myConn.Close()
                 Exit Sub
             End If
             ' On a verification page the loop ends and the user finishes the check in FrmIE. This
             ' row stays null too.
             If InStr(PageCode, "发现您的网络环境有异常，为保证正常使用，请验证") > 0 Then
                 AddItem("验证码", Cominfourl, "", "")
+                myConn.Close()
                 Exit Sub
             End If
 
@@ -178,14 +182,15 @@ Public Class FrmGetUserRegDate
             ' in the form 年月日.
             RegDate = tgcls.DELHtml(RegDate)
             RegDate = tgcls.DELSpace(RegDate)
-            AddItem("状态", ">> 填补[诚信通开通日期]成功！", "", "")
+            AddItem("状态", If(RegDate = "", ">> 获取不到[诚信通开通日期]！", ">> 填补[诚信通开通日期]成功！"), "", "")
             AddItem("显示", AlibabaID, UserName, RegDate)
             ' The row is always shown, but it is written to the database only when both
-            ' SoftRegTrue and SumTrue are set.
+            ' SoftRegTrue and SumTrue are set and a date was found; without one it stays null and
+            ' is read again on the next start.
             If SoftRegTrue = False Or SumTrue = False Then
                 AddItem("状态", "未注册用户不能保存[诚信通开通日期]！请升级为企业版注册用户！", "", "")
             Else
-                If SumTrue = True Then
+                If SumTrue = True And RegDate <> "" Then
                     SaveData(RegDate, ID)
                 End If
             End If
@@ -194,7 +199,7 @@ Public Class FrmGetUserRegDate
             ' OpenWebNum is a field and is not reset on start.
             If OpenWebNum >= OpenWebNumMax Then
                 AddItem("状态", ">> 连续访问 " & OpenWebNum & " 页，暂停" & SleepInt & "秒！" & vbCrLf, "", "")
-                System.Threading.Thread.Sleep(SleepInt * 1000)
+                System.Threading.Thread.Sleep(Math.Max(SleepInt, 0) * 1000)
                 OpenWebNum = 0
             End If
         Next

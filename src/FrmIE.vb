@@ -21,6 +21,7 @@ Public Class FrmIE
 
         sReader = New IO.StreamReader(WebBrowser1.DocumentStream, System.Text.Encoding.GetEncoding("gb2312"))
         Dim s As String = sReader.ReadToEnd
+        sReader.Close()
 
         '关闭窗体
         Me.Close()

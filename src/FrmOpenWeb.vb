@@ -55,17 +55,22 @@ Public Class FrmOpenWeb
         ' Each value is the text between two page labels, so the labels must match the page
         ' exactly, including spaces.
         Dim P_RegTime As String = SumGet.GetContent(Str, "注册时间：", "经 验 值", 0)
-        Dim C_Experience As String = SumGet.GetContent(Str, "社区职务：", "注册时间", 0)
-        Dim C_Logintime As String = SumGet.GetContent(Str, "经 验 值：", "最近登录时间", 0)
-        Dim C_Wealth As String = SumGet.GetContent(Str, "最近登录时间：", "财 富 值", 0)
-        Dim C_Clubstuff As String = SumGet.GetContent(Str, "财 富 值：", "生意经提问数", 0)
-        Dim Duty As String = SumGet.GetContent(Str, "工作经历", "职    务：", 0)
-        If InStr(Duty, "先生") > 0 Then
-            Duty = "先生"
+        Dim C_Experience As String = SumGet.GetContent(Str, "经 验 值：", "最近登录时间", 0)
+        Dim C_Logintime As String = SumGet.GetContent(Str, "最近登录时间：", "财 富 值", 0)
+        Dim C_Wealth As String = SumGet.GetContent(Str, "财 富 值：", "生意经提问数", 0)
+        Dim C_Clubstuff As String = SumGet.GetContent(Str, "社区职务：", "注册时间", 0)
+        Dim Sex As String = SumGet.GetContent(Str, "工作经历", "职    务：", 0)
+        If InStr(Sex, "先生") > 0 Then
+            Sex = "先生"
         Else
-            Duty = "女士"
+            Sex = "女士"
         End If
-        Dim Sex As String = SumGet.GetContent(Str, "职    务：", "所 在 地", 0)
+        Dim Duty As String = SumGet.GetContent(Str, "职    务：", "所 在 地", 0)
+        ' The page has loaded: its values are saved and the caller moves on, as on a timeout.
+        Timer1.Enabled = False
+        SaveData(P_RegTime, C_Experience, C_Logintime, C_Wealth, C_Clubstuff, Duty, Sex)
+        DataListSearchTrue = True
+        Close()
     End Sub
 
     Private Sub SaveData(ByVal P_RegTime As String, ByVal C_Experience As String, ByVal C_Logintime As String, _

@@ -92,7 +92,7 @@ Public Class FrmSaveData
         End If
         For i As Integer = 0 To ListView1.Items.Count - 1
             If ListView1.Items(i).Checked = True Then
-                TitleStr &= ListView1.Items(i).Text
+                TitleStr &= ListView1.Items(i).Text & vbTab
             End If
         Next
         ' The buttons stay disabled so only one export thread runs; the form closes when it
@@ -131,9 +131,9 @@ Public Class FrmSaveData
         '加入标题
         For mi As Integer = 0 To MyDataGridView.ColumnCount - 1
             Dim Str As String = MyDataGridView.Columns(mi).HeaderText
-            ' Checked headers are joined with no separator, so a column counts as selected when
-            ' its header text appears anywhere in TitleStr.
-            If InStr(TitleStr, Str) > 0 Then
+            ' Checked headers are joined, each followed by a tab, so a column counts as selected
+            ' when its whole header text is one of them.
+            If InStr(vbTab & TitleStr, vbTab & Str & vbTab) > 0 Then
                 '判断是否为第一个标题.
                 If zt <> "" Then
                     zt &= vbTab & Str
@@ -148,8 +148,8 @@ Public Class FrmSaveData
             Dim str2 As String = "" '保存每行的内容.
             For mi As Integer = 0 To MyDataGridView.Columns.Count - 1
                 Dim Str As String = MyDataGridView.Columns(mi).HeaderText
-                If InStr(TitleStr, Str) > 0 Then '验证.
-                    Dim str3 As String = MyDataGridView.Item(mi, i).Value.ToString
+                If InStr(vbTab & TitleStr, vbTab & Str & vbTab) > 0 Then '验证.
+                    Dim str3 As String = Convert.ToString(MyDataGridView.Item(mi, i).Value)
                     ' Cells holding "无" are exported as empty.
                     If str3 = "无" Then
                         str3 = ""
@@ -165,7 +165,10 @@ Public Class FrmSaveData
             Call AddItem(i, RowCount)
         Next
         Dim General As New SumGetCls
-        General.TextWrite(zt, SaveFilePath, 0)
+        If Not General.TextWrite(zt, SaveFilePath, 0) Then
+            MessageBox.Show("导出失败！无法写入文件：" & SaveFilePath, "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Call AddItem("完成", SaveFilePath)
     End Sub
 
@@ -193,7 +196,7 @@ Public Class FrmSaveData
         '写入标题
         For i As Integer = 0 To MyDataGridView.ColumnCount - 1
             Dim Str As String = MyDataGridView.Columns(i).HeaderText
-            If InStr(TitleStr, Str) > 0 Then
+            If InStr(vbTab & TitleStr, vbTab & Str & vbTab) > 0 Then
                 ' Int counts only selected columns, so they are packed from column 1 with no gaps.
                 ' Row 1 holds headers and grid row i goes to sheet row i + 2.
                 Int += 1
@@ -212,11 +215,11 @@ Public Class FrmSaveData
             '第1列开始写入.
             For mi As Integer = 0 To MyDataGridView.Columns.Count - 1
                 Dim Str As String = MyDataGridView.Columns(mi).HeaderText
-                str2 = MyDataGridView.Item(mi, i).Value.ToString
+                str2 = Convert.ToString(MyDataGridView.Item(mi, i).Value)
                 If str2 = "无" Then
                     str2 = ""
                 End If
-                If InStr(TitleStr, Str) > 0 Then '验证.
+                If InStr(vbTab & TitleStr, vbTab & Str & vbTab) > 0 Then '验证.
                     Int += 1
                     MySheets.Cells(i + 2, Int) = str2
                 End If

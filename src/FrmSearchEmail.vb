@@ -54,6 +54,7 @@ Public Class FrmSearchEmail
                 EditTaskXml(GetTaskFilePath, GetAllEmailNum + 1)
                 ListView1.Items(LvIDInt).ImageIndex = 2
                 Strue = False
+                Timer1.Enabled = False
                 Button2.Enabled = True
                 Button1.Enabled = False
                 MessageBox.Show("填补Email地址完成！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -147,6 +148,8 @@ Public Class FrmSearchEmail
             GetTaskFilePath = TaskFilePath + ListView1.Items(ListID).Text + ".xml"
             ' The control allows 1 to 60 seconds, so SleepNum is 1000 to 60000 ms; 5 gives 5000.
             SleepNum = Convert.ToInt32(NumericUpDown1.Value * 1000) '暂停时间
+            ' A worker stopped during a fetch or a pause has not seen Strue yet: it ends here.
+            If Td IsNot Nothing AndAlso Td.IsAlive Then Td.Abort()
             Td = New Thread(AddressOf Go)
             ' A background thread does not keep the process alive once the form closes.
             Td.IsBackground = True
@@ -184,8 +187,8 @@ Public Class FrmSearchEmail
             Dim i As Integer
             For i = 0 To sdv.Count - 1
                 ' Strue is the only stop signal. The worker sees it at these checks, so a page
-                ' fetch already under way is not cut short.
-                If Not Strue Then Exit Sub
+                ' fetch already under way is not cut short, unless a new start ends the worker.
+                If Not Strue Then oleDbconAll.Close() : Exit Sub
                 Dim id As String = ""
                 Dim CompanyName As String = ""
                 Dim SiteUrl As String = ""
@@ -265,11 +268,10 @@ Public Class FrmSearchEmail
         Dim StrEmail As String
         If IfGetAll = True Then
             StrEmail = GetRegexString(_HtmlCode, "\w+([-+.]\w+)*@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([\w-]+\.)+))([a-zA-Z]{2,3}|[0-9]{1,3})(\]?)")
-            ' In multi-address mode GetRegexString ends every match with compart, so one trailing
-            ' character is cut here, which fits a one-character separator. With no match the
-            ' length is -1, Mid raises, On Error Resume Next skips the line and StrEmail stays
-            ' empty.
-            StrEmail = Mid(StrEmail, 1, StrEmail.Length - 1)
+            ' In multi-address mode GetRegexString ends every match with compart, so the trailing
+            ' separator is cut here. With no match and a separator the length is negative, Mid
+            ' raises, On Error Resume Next skips the line and StrEmail stays empty.
+            StrEmail = Mid(StrEmail, 1, StrEmail.Length - compart.Length)
         Else
             StrEmail = GetRegValue(_HtmlCode, "\w+([-+.]\w+)*@((\[[0-9]{1,3}\.[0-9]{1,3}\.[0-9]{1,3}\.)|(([\w-]+\.)+))([a-zA-Z]{2,3}|[0-9]{1,3})(\]?)")
         End If
@@ -282,7 +284,7 @@ Public Class FrmSearchEmail
         Dim StrHtml1, StrUrl1 As String
         ' On an empty result this pauses, SearchGo1 pauses again, and then this method pauses a
         ' third time. At 2 seconds, a company that needs both searches waits 6 seconds.
-        StrUrl1 = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & KeyWords & "%20" & "邮箱:" & "&pn=0&ver=0&cl=3&uim=3&usm=0"
+        StrUrl1 = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & Uri.EscapeDataString(KeyWords) & "%20" & "邮箱:" & "&pn=0&ver=0&cl=3&uim=3&usm=0"
         Dim Url10 As New SumGetCls
         StrHtml1 = Url10.GetPageCode(StrUrl1, "Default", 120000, False, "", 0, "", "", "", Nothing)
         ' On the automated-request notice nothing is saved and there is no pause. The row keeps a
@@ -311,7 +313,8 @@ Public Class FrmSearchEmail
         Dim StrHtml1, StrUrl1 As String
         StrUrl1 = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & LinkManStr & "%20" & "邮箱:" & "&pn=0&ver=0&cl=3&uim=3&usm=0"
         Dim Url10 As New SumGetCls
-        StrHtml1 = Url10.GetPageCode(StrUrl1, "Default", 120000, False, "", 0, "", "", "", Nothing)
+        ' Without a contact name there is nothing to search for: the row is saved as "无" below.
+        If LinkManStr <> "" Then StrHtml1 = Url10.GetPageCode(StrUrl1, "Default", 120000, False, "", 0, "", "", "", Nothing)
         If InStr(StrHtml1, "您的查询看起来类似于来自计算机软件的自动请求") > 0 Then
             Exit Sub
         End If
@@ -373,7 +376,7 @@ Public Class FrmSearchEmail
             Dim regex2 As String = RegexString
             For Each match2 As Match In Regex.Matches(HtmlCode, regex2)
                 Dim ke As String = match2.Value
-                If InStr(str, ke) = 0 Then str = str & match2.Value & compart
+                If InStr(compart & str, compart & ke & compart) = 0 Then str = str & match2.Value & compart
             Next match2
         Catch ex1 As Exception
         End Try
@@ -393,7 +396,7 @@ Public Class FrmSearchEmail
         ' Stop acts only while a row is selected.
         If ListView1.SelectedItems.Count <> 0 Then
             Dim ListID As Integer = ListView1.SelectedItems(0).Index
-            ListView1.Items(ListID).ImageIndex = 0
+            ListView1.Items(LvIDInt).ImageIndex = 0
             Strue = False
             Button2.Enabled = True
             Button1.Enabled = False

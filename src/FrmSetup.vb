@@ -209,6 +209,7 @@ Public Class FrmSetup
         For Each Temp_oListViewItem In TabControl.TabPages
             If Temp_oListViewItem.Tag = Temp_FilePath Then
                 TabControl.TabPages.Remove(Temp_oListViewItem)
+                Temp_oListViewItem.Dispose() ' with the task form it holds
             End If
         Next
         Dim tp As New TabPage(Temp_Text)
@@ -568,7 +569,7 @@ Public Class FrmSetup
                 FileCopy(Application.StartupPath & "\Mode.dll", dbPath) '清除已获取的数据，生成空数据库
             End If
         Next
-        MessageBox.Show("任务初始化成功！", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(If(Err.Number = 0, "任务初始化成功！", "任务初始化出错！" & vbCrLf & Err.Description), "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Lv_List.Items.Clear()
         Call ListFiles(TaskFilePath)
 
@@ -586,6 +587,8 @@ Public Class FrmSetup
             Exit Sub
         End If
 
+        ' An open timer dialog already lists the tasks.
+        If FrmTimer.Visible Then FrmTimer.Activate() : Exit Sub
         For I As Short = 0 To Lv_List.Items.Count - 1
             If Lv_List.Items(I).ImageIndex <> 2 Then
                 Dim tmpi As ListViewItem = FrmTimer.ListView1.Items.Add(Lv_List.Items(I).Text)

@@ -409,11 +409,11 @@ Public Class FrmTask
         html = gethtml.GetPageCode("http://exodus.1688.com/company/sitemap.htm", "Default", HttpTimeout, chkUseProxy, txtProxyAddress, txtProxyPort, txtUserName, txtPassword, txtDomain, Nothing)
         Dim StrHtml() As String
         ' Chunks are split on the category table markup. Both loops start at 1 to skip the text
-        ' before the first split and stop before the last chunk. The first row's text names the
-        ' big category, and each width="33%" cell holds one small category.
+        ' before the first split and run to the last chunk. The first row's text names the big
+        ' category, and each width="33%" cell holds one small category.
         StrHtml = Split(html, "<table height=""32"" border=""0"" cellpadding=""0"" cellspacing=""0"">")
         Dim I, J As Integer
-        For I = 1 To UBound(StrHtml) - 1
+        For I = 1 To UBound(StrHtml)
             Dim UrlList1, UrlList11 As String
             UrlList1 = gethtml.GetContent(StrHtml(I), "<tr>", "</tr>", 0)
             UrlList11 = gethtml.DELSpace(gethtml.DELHtml(UrlList1))
@@ -421,7 +421,7 @@ Public Class FrmTask
             Dim StrHtml2() As String
             StrHtml2 = Split(StrHtml(I), "width=""33%"">", -1)
 
-            For J = 1 To UBound(StrHtml2) - 1
+            For J = 1 To UBound(StrHtml2)
                 Dim Titles, Urls As String
                 Titles = gethtml.GetContent(StrHtml2(J), "class=""C"">", "</A>", 0)
                 Urls = gethtml.GetContent(StrHtml2(J), "<A href=""", """ class=", 0)
@@ -498,10 +498,9 @@ Public Class FrmTask
 
     Private Sub ComB_Small_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComB_Small.SelectedIndexChanged
         On Error Resume Next
-        ' This replaces the big-category filter. The URL comes from the first row with this small
-        ' title, whichever big category it is under, and the next ComB_Big change restores the
-        ' big-category filter.
-        SmallDv.RowFilter = "SmallTitle='" & ComB_Small.Text & "'"
+        ' The URL comes from the row with this small title under the chosen big category, and the
+        ' next ComB_Big change restores the big-category filter.
+        SmallDv.RowFilter = "BigTitle='" & ComB_Big.Text & "' and SmallTitle='" & ComB_Small.Text & "'"
         Txturl.Text = SmallDv.Item(0).Row(2).ToString
     End Sub
 

@@ -21,12 +21,13 @@ Public Class FrmTaskAdd
                     Dim a As Integer
                     For a = 0 To CShort(FrmSetup.Lv_List.Items.Count - 1) Step 1
                         ' Tag holds the task file path (set below), so a matching row is the task
-                        ' being replaced. Its task file and database are deleted before the row is
-                        ' removed.
+                        ' being replaced. The row is removed before its task file and database are
+                        ' deleted, so a missing or locked file cannot leave it beside the new one.
                         If FrmSetup.Lv_List.Items(a).Tag = TaskPath Then
-                            Kill(FrmSetup.Lv_List.Items(a).Tag)
-                            Kill(FrmSetup.Lv_List.Items(a).SubItems(7).Text)
+                            Dim Old As ListViewItem = FrmSetup.Lv_List.Items(a)
                             FrmSetup.Lv_List.Items.RemoveAt(a)
+                            Kill(Old.Tag)
+                            Kill(Old.SubItems(7).Text)
                             Exit For
                         End If
                     Next
@@ -38,6 +39,9 @@ Public Class FrmTaskAdd
             End If
         End If
         Try
+            ' The new task's database is a copy of the template beside the program. It comes first,
+            ' so a failed copy leaves no task file or list row behind.
+            FileCopy(Application.StartupPath + "\Mode.dll", DatabasePath)
 
             Dim writer As New Xml.XmlTextWriter(TaskPath, Nothing)
             writer.Formatting = System.Xml.Formatting.Indented
@@ -84,15 +88,13 @@ Public Class FrmTaskAdd
             item.SubItems.Add(IfGetCompanyInfo.Checked)
 
             item.Tag = TaskPath
-            ' The new task's database is a copy of the template beside the program.
-            FileCopy(Application.StartupPath + "\Mode.dll", DatabasePath)
             Me.Close()
             If CheckBox1.Checked = True Then
                 FrmTask.Show()
                 FrmTask.Owner = FrmSetup
             End If
         Catch ex As Exception
-            MessageBox.Show("任务名称出错，只能是中英文或数字！", "警告", MessageBoxButtons.OKCancel, MessageBoxIcon.Asterisk)
+            MessageBox.Show("任务名称出错，只能是中英文或数字！" & vbCrLf & ex.Message, "警告", MessageBoxButtons.OKCancel, MessageBoxIcon.Asterisk)
         End Try
     End Sub
 

@@ -102,11 +102,13 @@ Public Class FrmTaskBar
                     ' removal.
                     For i As Integer = 0 To CShort(FrmSetup.Lv_List.Items.Count - 1)
                         If FrmSetup.Lv_List.Items(i).Tag = xmlfile Then
-                            Kill(FrmSetup.Lv_List.Items(i).Tag)
-                            ' Sub-item 7 is the database path, matching the column order added
-                            ' further down.
-                            Kill(FrmSetup.Lv_List.Items(i).SubItems(7).Text)
+                            ' The row goes first, so a missing or locked file cannot leave it
+                            ' beside the new one. Sub-item 7 is the database path, matching the
+                            ' column order added further down.
+                            Dim Old As ListViewItem = FrmSetup.Lv_List.Items(i)
                             FrmSetup.Lv_List.Items.RemoveAt(i)
+                            Kill(Old.Tag)
+                            Kill(Old.SubItems(7).Text)
                             Exit For
                         End If
                     Next
@@ -114,6 +116,9 @@ Public Class FrmTaskBar
 
                 End Try
             End If
+            ' The new task database is a copy of Mode.dll. It is copied first, so a failed copy
+            ' leaves no task file or list entry behind.
+            FileCopy(Application.StartupPath & "\Mode.dll", TaskDb)
             Dim XmlDoc As New Xml.XmlTextWriter(xmlfile, Nothing)
             XmlDoc.Formatting = Xml.Formatting.Indented
             '开始创建文档
@@ -173,9 +178,6 @@ Public Class FrmTaskBar
             lvt.SubItems.Add(SoURL1)
             lvt.SubItems.Add("True")
             lvt.Tag = xmlfile
-            ' The new task database is a copy of Mode.dll. It is copied after the list entry
-            ' exists, so a failed copy still leaves the entry in the list.
-            FileCopy(Application.StartupPath & "\Mode.dll", TaskDb)
             AddItem("显示", "  建立任务成功！" & vbCrLf)
         Catch ex As Exception
             AddItem("显示", "  建立任务失败！" & ex.Message & vbCrLf)
@@ -221,7 +223,8 @@ Public Class FrmTaskBar
         ' search starts only once the page has set a non-empty cookie.
         If WebBrowser1.IsBusy = False Then
             SiteCookes = WebBrowser1.Document.Cookie
-            If SiteCookes <> "" Then
+            ' Only the first completed page starts the search; a redirect or refresh fires again.
+            If SiteCookes <> "" And T Is Nothing Then
                 GetStart()
             End If
         End If
@@ -345,7 +348,7 @@ Public Class FrmTaskBar
             End If
         Else
             '通过数据总数计算,必须大于0，不然出错
-            T_Pages = Math.Round(T_Infos / MaxOnePageInfo)
+            T_Pages = Math.Ceiling(T_Infos / MaxOnePageInfo)
         End If
         T_Pages = str.DELSpace(str.DELHtml(T_Pages))
         If str.IsNumber(T_Pages) = True Then
@@ -363,7 +366,7 @@ Public Class FrmTaskBar
         ' Finds the "next page" link that points to page 2 and keeps only its href. The template
         ' depends on this exact markup, so if the markup changes the result is empty and the error
         ' branch below runs.
-        RegStr = str.GetRegValue(GetCodes, "<a href="".*"" target=""_self"" class=""page-next"" trace=""pageNode"" beginPage=""2"" rel=""nofollow"">下一页</a>")
+        RegStr = str.GetRegValue(GetCodes, "<a href=""[^""]*"" target=""_self"" class=""page-next"" trace=""pageNode"" beginPage=""2"" rel=""nofollow"">下一页</a>")
         RegStr = str.GetContent(RegStr, "<a href=""", """", 0)
         ' Turns the page-2 address into a template. For example, "...&beginPage=2" becomes
         ' "...&beginPage={page}".

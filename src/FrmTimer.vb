@@ -85,6 +85,8 @@ Public Class FrmTimer
         Dim xe As Xml.XmlElement
         Dim xn As Xml.XmlElement
         xe = xmlDoc.SelectSingleNode("Root")
+        ' A missing or unreadable file, or one without Root, gets a new Root, written below.
+        If xe Is Nothing Then xmlDoc.RemoveAll() : xe = xmlDoc.CreateElement("Root")
         ' Clears every child of Root, so the file holds only the settings and tasks written below.
         xe.RemoveAll()
 

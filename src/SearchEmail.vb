@@ -118,8 +118,10 @@ Public Class SearchEmail
                         If InStr(Getcodes, "<meta http-equiv=""refresh"" content=") > 0 Then
                             Dim urlStr As String
                             urlStr = cls.GetContent(Getcodes, "<meta http-equiv=""refresh"" content=", ">", 0)
-                            urlStr = cls.GetContent(Getcodes, "URL=", """", 0)
+                            urlStr = cls.GetContent(urlStr, "URL=", """", 0)
                             urlStr = cls.FormatUrl(urlStr, s)
+                            ' The followed page stands for the site from here on.
+                            s = urlStr
                             Getcodes = cls.GetPageCode(urlStr, "", HttpTimeout, False, "", 0, "", "", "", Nothing)
                         End If
                         If InStr(Getcodes.ToLower, "charset=utf-8") > 0 Then
@@ -127,9 +129,9 @@ Public Class SearchEmail
                         End If
                         str = ""
                         str = cls.GetEmail(Getcodes)
-                        ' The first page yielding any address ends the whole search, skipping the
-                        ' search-engine fallback.
-                        If str <> "" Then
+                        ' The first page yielding an address not yet saved for any member ends the
+                        ' whole search, skipping the search-engine fallback.
+                        If HasNewEmail(str) Then
                             SaveEmailToData(str, ID, CompanyNameStr)
                             Exit Sub
                         Else
@@ -153,7 +155,7 @@ Public Class SearchEmail
                                     Dim Getcode As String = cls.GetPageCode(u, "", HttpTimeout, False, "", 0, "", "", "", Nothing)
                                     Dim str2 As String = ""
                                     str2 = cls.GetEmail(Getcode)
-                                    If str2 <> "" Then
+                                    If HasNewEmail(str2) Then
                                         SaveEmailToData(str2, ID, CompanyNameStr)
                                         Exit Sub
                                     End If
@@ -163,7 +165,7 @@ Public Class SearchEmail
                     End If
                 End If
             Next
-            ' Reached only when no fetched page yielded an address.
+            ' Reached only when no fetched page yielded a new address.
             If IfSearchBaidu Then
                 AddItem("状态", CompanyNameStr & " 会员企业网站搜索不到邮箱，转到百度进行搜索...", "", "")
                 SearchToBaidu(ID, CompanyNameStr)
@@ -217,7 +219,7 @@ Public Class SearchEmail
         Dim cls As New SumGetCls
         Dim co As String
         If IFSearchCom Then
-            UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & CompanyNameStr & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
+            UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & Uri.EscapeDataString(CompanyNameStr) & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
             AddItem("状态", "以公司名称为关键词查询：" & UrlStr, "", "")
             co = cls.GetPageCode(UrlStr, "", HttpTimeout, False, "", 0, "", "", "", Nothing)
         Else
@@ -225,9 +227,9 @@ Public Class SearchEmail
         End If
         Dim str As String = ""
         str = BaiduEmail(co)
-        If str = "" Then
+        If Not HasNewEmail(str) Then
             If IFSearchLinkMan Then
-                UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & CompanyNameStr & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
+                UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & Uri.EscapeDataString(CompanyNameStr) & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
                 AddItem("状态", "以公司名称为关键词查不到邮箱，将以个人姓名为关键词查询:" & UrlStr, "", "")
                 co = cls.GetPageCode(UrlStr, "", HttpTimeout, False, "", 0, "", "", "", Nothing)
                 str = BaiduEmail(co)
@@ -235,7 +237,7 @@ Public Class SearchEmail
                 co = ""
             End If
         End If
-        If str <> "" Then
+        If HasNewEmail(str) Then
             SaveEmailToData(str, ID, CompanyNameStr)
         Else
             AddItem("状态", CompanyNameStr & " 搜索不到邮箱，继续下一个", "", "")
@@ -293,6 +295,16 @@ Public Class SearchEmail
         ' the next record.
         AddItem("完成", CompanyNameStr, "", "")
     End Sub
+    ''' <summary>
+    ''' True when one address of the vbCrLf-separated list is not yet saved for any member; an
+    ''' address already saved is no find for this one.
+    ''' </summary>
+    Private Function HasNewEmail(ByVal EmailStr As String) As Boolean
+        For Each i0 As String In Split(EmailStr, vbCrLf)
+            If i0 <> "" AndAlso SelectData(i0) Then Return True
+        Next
+        Return False
+    End Function
     Private Function SelectData(ByVal Email As String) As Boolean
         Try
             Dim Conn As New System.Data.OleDb.OleDbConnection(EStrconn)
@@ -317,7 +329,7 @@ Public Class SearchEmail
             End If
         Catch ex As Exception
             AddItem("状态", "数据库查询出错,可能不能正常保存邮箱...", "", "")
-            Return False
+            Return True
         End Try
     End Function
     Private Sub SaveData(ByVal ID As Integer, ByVal Email As String)

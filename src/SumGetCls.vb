@@ -171,10 +171,10 @@ Public Class SumGetCls
         Dim regexDate As System.Text.RegularExpressions.Regex = New Regex("[0-9]*[.][0-9]*[.][0-9]*")
         Dim regexNumber As System.Text.RegularExpressions.Regex = New Regex("[0-9]*[-][0-9]*[-][0-9]*")
 
-        ' Accepted, e.g. "-12", "3.5", ".5" and "-.5". A lone "-" also satisfies strRegex3. An
-        ' empty string matches neither pattern and gives False.
+        ' Accepted, e.g. "-12", "3.5", ".5" and "-.5". A lone "-" or an empty string matches
+        ' neither pattern and gives False.
         Dim strRegex2 As String = "^([-]|[.]|[-.]|[0-9])[0-9]*[.]*[0-9]+$"
-        Dim strRegex3 As String = "^([-]|[0-9])[0-9]*$"
+        Dim strRegex3 As String = "^[-]?[0-9]+$"
         strRegex = "(" + strRegex2 + ")|(" + strRegex3 + ")"
 
         Dim regexNum As System.Text.RegularExpressions.Regex = New Regex(strRegex)
@@ -217,16 +217,16 @@ Public Class SumGetCls
         HtmlCode = DelScript(HtmlCode)
         Dim start, last As String
         start = InStr(HtmlCode, "<")
-        last = InStr(HtmlCode, ">")
+        last = InStr(CInt(start) + 1, HtmlCode, ">")
         Dim str As String
-        ' Each pass deletes the first "<...>" span and every identical copy of it. The loop stops
-        ' as soon as the first ">" comes before the first "<", so in "a > b <i>c</i>" the tags are
-        ' kept.
+        ' Each pass deletes the first "<...>" span, up to the first ">" after its "<", and every
+        ' identical copy of it. A ">" before the first "<" is text and stays: "a > b <i>c</i>"
+        ' gives "a > b c".
         Do While start > 0 And last > 0 And last - start > 0
             str = Mid(HtmlCode, start, last - start + 1)
             HtmlCode = Replace(HtmlCode, str, "")
             start = InStr(HtmlCode, "<")
-            last = InStr(HtmlCode, ">")
+            last = InStr(CInt(start) + 1, HtmlCode, ">")
         Loop
         DELHtml = HtmlCode
     End Function
@@ -298,8 +298,8 @@ Public Class SumGetCls
         sw.WriteLine(msg)
         sw.Close()
         fs.Close()
-        ' Only an empty path gives False. Any I/O error is skipped and True is still returned.
-        TextWrite = True
+        ' An empty path or any I/O error gives False.
+        TextWrite = (Err.Number = 0)
     End Function
     '''读取文本
     Function TextRead(ByVal filepath As String) As String
@@ -312,7 +312,7 @@ Public Class SumGetCls
         End If
         ' An empty path or a missing file gives "".
         If File.Exists(filepath) Then
-            fs = New FileStream(filepath, FileMode.Open)
+            fs = New FileStream(filepath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             sr = New StreamReader(fs, System.Text.Encoding.Default)
             Dim msg As String
             msg = sr.ReadToEnd().ToString()
@@ -336,13 +336,13 @@ Public Class SumGetCls
             Dim tempHtml, baseurl, urlTemp As String
             tempHtml = HtmlCode
             ' The base href is read from the lower-cased page, so baseurl is lower-case. When it
-            ' is present, each link is appended to it directly and FormatUrl is not used.
+            ' is present, each link is resolved against it instead of the page address.
             baseurl = GetContent(HtmlCode.ToLower(), "<base href=""", """", 0)
             If baseurl = "" Then
                 baseurl = GetContent(HtmlCode.ToLower(), "<base href='", "'", 0)
             End If
             urlTemp = ""
-            regextr = "<[A|a]\s+[^>]*[h|H)(r|R)(e|E)(f|F]=['""]{0,1}(?<url>[^""'<>]*)['""]{0,1}(|\s+[^>]*)>"
+            regextr = "<[A|a]\s+[^>]*(h|H)(r|R)(e|E)(f|F)=['""]{0,1}(?<url>[^""'<>]*)['""]{0,1}(|\s+[^>]*)>"
             For Each m As Match In System.Text.RegularExpressions.Regex.Matches(tempHtml, regextr)
                 Dim birturl As String
                 birturl = m.Value
@@ -372,24 +372,24 @@ Public Class SumGetCls
                     (zctitleGroups <> "#") And
                     (zctitleGroups <> "/") Then
                     If filename <> "" Then
-                        If InStr(FilterExtensions, filename) = 0 Then
+                        If InStr(FilterExtensions & ".", "." & filename & ".") = 0 Then
                             If baseurl = "" Then
                                 zctitleGroups = FormatUrl(zctitleGroups, PageUrl)
                             Else
-                                zctitleGroups = baseurl & zctitleGroups
+                                zctitleGroups = FormatUrl(zctitleGroups, baseurl)
                             End If
                             ' An empty FlagStr equals Nothing in VB, so it means no filter.
                             ' Otherwise the URL must contain FlagStr, compared case-sensitively.
                             If FlagStr <> Nothing Then
                                 If InStr(zctitleGroups, FlagStr) > 0 Then
-                                    If InStr(urlTemp, zctitleGroups.ToLower) = 0 Then
-                                        urlTemp = urlTemp & zctitleGroups.ToLower
+                                    If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
+                                        urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
                                         returnhashtable.Add(zctitleGroups, zctitleGroups)
                                     End If
                                 End If
                             Else
-                                If InStr(urlTemp, zctitleGroups.ToLower) = 0 Then
-                                    urlTemp = urlTemp & zctitleGroups.ToLower
+                                If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
+                                    urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
                                     returnhashtable.Add(zctitleGroups, zctitleGroups)
                                 End If
                             End If
@@ -398,18 +398,18 @@ Public Class SumGetCls
                         If baseurl = "" Then
                             zctitleGroups = FormatUrl(zctitleGroups, PageUrl)
                         Else
-                            zctitleGroups = baseurl & zctitleGroups
+                            zctitleGroups = FormatUrl(zctitleGroups, baseurl)
                         End If
                         If FlagStr <> Nothing Then
                             If InStr(zctitleGroups, FlagStr) > 0 Then
-                                If InStr(urlTemp, zctitleGroups.ToLower) = 0 Then
-                                    urlTemp = urlTemp & zctitleGroups.ToLower
+                                If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
+                                    urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
                                     returnhashtable.Add(zctitleGroups, zctitleGroups)
                                 End If
                             End If
                         Else
-                            If InStr(urlTemp, zctitleGroups.ToLower) = 0 Then
-                                urlTemp = urlTemp & zctitleGroups.ToLower
+                            If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
+                                urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
                                 returnhashtable.Add(zctitleGroups, zctitleGroups)
                             End If
                         End If
@@ -435,7 +435,7 @@ Public Class SumGetCls
             tempHtml = Replace(HtmlCode, "title=", "")
             urlTemp = ""
             ' Unlike GetHrefA, the tag must be closed by </a>, and <base href> is ignored.
-            regextr = "<[A|a]\s+[^>]*[h|H)(r|R)(e|E)(f|F]=['""]{0,1}(?<url>[^""'<>]*)['""]{0,1}(|\s+[^>]*)>(?:(?:<[^<>]+>)*(?<title>[^<>]*)(?:<[^<>]+>)*)</[a|A]>"
+            regextr = "<[A|a]\s+[^>]*(h|H)(r|R)(e|E)(f|F)=['""]{0,1}(?<url>[^""'<>]*)['""]{0,1}(|\s+[^>]*)>(?:(?:<[^<>]+>)*(?<title>[^<>]*)(?:<[^<>]+>)*)</[a|A]>"
             For Each m As Match In System.Text.RegularExpressions.Regex.Matches(tempHtml, regextr)
                 Dim birtitle, birturl As String
                 birtitle = m.Value
@@ -451,18 +451,18 @@ Public Class SumGetCls
                     (birturl <> "#") And
                     (birturl <> "/") Then
                     If filename <> "" Then
-                        If InStr(FilterExtensions, filename) = 0 Then
+                        If InStr(FilterExtensions & ".", "." & filename & ".") = 0 Then
                             birturl = FormatUrl(birturl, PageUrl)
                             If FlagStr <> Nothing Then
                                 If InStr(birturl, FlagStr) > 0 Then
-                                    If InStr(urlTemp, birturl.ToLower) = 0 Then
-                                        urlTemp = urlTemp & birturl.ToLower
+                                    If InStr(urlTemp, vbLf & birturl.ToLower & vbLf) = 0 Then
+                                        urlTemp = urlTemp & vbLf & birturl.ToLower & vbLf
                                         returnhashtable.Add(birturl, TitleUrl)
                                     End If
                                 End If
                             Else
-                                If InStr(urlTemp, birturl.ToLower) = 0 Then
-                                    urlTemp = urlTemp & birturl.ToLower
+                                If InStr(urlTemp, vbLf & birturl.ToLower & vbLf) = 0 Then
+                                    urlTemp = urlTemp & vbLf & birturl.ToLower & vbLf
                                     returnhashtable.Add(birturl, TitleUrl)
                                 End If
                             End If
@@ -471,14 +471,14 @@ Public Class SumGetCls
                         birturl = FormatUrl(birturl, PageUrl)
                         If FlagStr <> Nothing Then
                             If InStr(birturl, FlagStr) > 0 Then
-                                If InStr(urlTemp, birturl.ToLower) = 0 Then
-                                    urlTemp = urlTemp & birturl.ToLower
+                                If InStr(urlTemp, vbLf & birturl.ToLower & vbLf) = 0 Then
+                                    urlTemp = urlTemp & vbLf & birturl.ToLower & vbLf
                                     returnhashtable.Add(birturl, TitleUrl)
                                 End If
                             End If
                         Else
-                            If InStr(urlTemp, birturl.ToLower) = 0 Then
-                                urlTemp = urlTemp & birturl.ToLower
+                            If InStr(urlTemp, vbLf & birturl.ToLower & vbLf) = 0 Then
+                                urlTemp = urlTemp & vbLf & birturl.ToLower & vbLf
                                 returnhashtable.Add(birturl, TitleUrl)
                             End If
                         End If
@@ -513,7 +513,7 @@ Public Class SumGetCls
         If Left(LCase(PrimitiveUrl), 2) = "//" Then
             PrimitiveUrl = "http:" & PrimitiveUrl
         End If
-        If Left(LCase(strUrl), 7) <> "http://" Then
+        If Left(LCase(strUrl), 7) <> "http://" And Left(LCase(strUrl), 8) <> "https://" Then
             strUrl = "http://" & strUrl
         End If
         strUrl = Replace(strUrl, "\", "/")
@@ -653,7 +653,7 @@ Public Class SumGetCls
         For Each m As Match In System.Text.RegularExpressions.Regex.Matches(HtmlCode, regextr)
             Dim birtemail = m.Value
             birtemail = DELChinese(birtemail).ToLower
-            If InStr(tempstr, birtemail) <= 0 Then
+            If InStr(vbCrLf & tempstr, vbCrLf & birtemail & vbCrLf) <= 0 Then
                 birtemail = Replace(birtemail, "#", "@")
                 If InStr(birtemail, "@") > 0 Then
                     Dim schzz As String = ".com|.ac|.net|.cn|.org|.edu|.gov|.biz|.cc|.info|.tv|.name|.其它|.hk|co.uk|.中国|.公司|.网络|.政务|.公益|.中國|.com.cn|.net.cn|.org.cn|.gov.cn|.edu.cn|.ac.cn|.bj.cn|.sh.cn|.tj.cn|.cq.cn|.he.cn|.sx.cn|.nm.cn|.ln.cn|.jl.cn|.hl.cn|.js.cn|.zj.cn|.ah.cn|.fj.cn|.jx.cn|.sd.cn|.ha.cn|.hb.cn|.hn.cn|.gd.cn|.gx.cn|.hi.cn|.sc.cn|.gz.cn|.yn.cn|.xz.cn|.sn.cn|.gs.cn|.qh.cn|.nx.cn|.xj.cn|.tw.cn|.hk.cn|.mo.cn|.其它.cn|.mil.cn|.政務|.網絡|.政务.cn|.公益.cn|.政務.中國|.公益.中國|.政务.中国|.公益.中国|.政務.cn|.政务.中國|.政務.中国|.com|.ad|.ae|.aero|.af|.ag|.ai|.al|.am|.an|.ao|.aq|.ar|.arpa|.as|.asia|.at|.au|.aw|.ax|.az|.ba|.bb|.bd|.be|.bf|.bg|.bh|.bi|.bj|.bm|.bn|.bo|.br|.bs|.bt|.bv|.bw|.by|.bz|.ca|.cat|.cd|.cf|.cg|.ch|.ci|.ck|.cl|.cm|.co|.coop|.cr|.cu|.cv|.cx|.cy|.cz|.de|.dj|.dk|.dm|.do|.dz|.ec|.ee|.eg|.er|.es|.et|.eu|.fi|.fj|.fk|.fm|.fo|.fr|.ga|.gb|.gd|.ge|.gf|.gg|.gh|.gi|.gl|.gm|.gn|.gp|.gq|.gr|.gs|.gt|.gu|.gw|.gy|.hm|.hn|.hr|.ht|.hu|.id|.ie|.il|.im|.in|.int|.io|.iq|.ir|.is|.it|.je|.jm|.jo|.jobs|.jp|.ke|.kg|.kh|.ki|.km|.kn|.kp|.kr|.kw|.ky|.kz|.la|.lb|.lc|.li|.lk|.lr|.ls|.lt|.lu|.lv|.ly|.ma|.mc|.md|.me|.mg|.mh|.mil|.mk|.ml|.mm|.mn|.mo|.mobi|.mp|.mq|.mr|.ms|.mt|.mu|.museum|.mv|.mw|.mx|.my|.mz|.na|.nc|.ne|.nf|.ng|.ni|.nl|.no|.np|.nr|.nu|.nz|.om|.pa|.pe|.pf|.pg|.ph|.pk|.pl|.pm|.pn|.pr|.pro|.ps|.pt|.pw|.py|.qa|.re|.ro|.rs|.ru|.rw|.sa|.sb|.sc|.sd|.se|.sg|.sh|.si|.sj|.sk|.sl|.sm|.sn|.so|.sr|.st|.su|.sv|.sy|.sz|.tc|.td|.tel|.tf|.tg|.th|.tj|.tk|.tl|.tm|.tn|.to|.tp|.tr|.travel|.tt|.tw|.tz|.ua|.ug|.uk|.us|.uy|.uz|.va|.vc|.ve|.vg|.vi|.vn|.vu|.wf|.ws|.ye|.yt|.za|.zm|.zw|.com.hk|.com.tw|.com.sg|.com.au"
@@ -731,9 +731,9 @@ Public Class SumGetCls
             ElseIf c = 32 Then
                 ChangeURL_gb2312_utf8 = ChangeURL_gb2312_utf8 & "+"
             Else
-                ' Hex adds no leading zero: byte 10 becomes "%A". For UTF-8, "中" gives
+                ' Two hex digits a byte: byte 10 becomes "%0A". For UTF-8, "中" gives
                 ' "%E4%B8%AD", and a space becomes "+".
-                ChangeURL_gb2312_utf8 = ChangeURL_gb2312_utf8 & "%" & Hex(c)
+                ChangeURL_gb2312_utf8 = ChangeURL_gb2312_utf8 & "%" & Hex(c).PadLeft(2, "0"c)
             End If
         Next
     End Function

@@ -254,6 +254,9 @@ Module Site
             Dim M As Member = Members.Find(Function(X) X.WebSite <> "" AndAlso New Uri(X.WebSite).Host = R.Host)
             If M IsNot Nothing AndAlso (R.Path = "/" OrElse R.Path = "/index.htm") Then
                 Reply(S, "200 OK", MemberSite(M), Encoding.UTF8)
+            ElseIf M IsNot Nothing AndAlso R.Path = "/old.htm" Then
+                ' A moved home page: its meta refresh leads to the site.
+                Reply(S, "200 OK", "<html><head><meta http-equiv=""refresh"" content=""0; URL=/index.htm""><title>" & Esc(M.Company) & "</title></head><body>本站已迁移。</body></html>", Gb)
             Else
                 Reply(S, "404 Not Found", "<html><head><title>404 Not Found</title></head><body><h1>Not Found</h1><p>" & Esc(R.Host & R.Path) & "</p></body></html>", Encoding.UTF8)
             End If

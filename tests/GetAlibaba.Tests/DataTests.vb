@@ -29,6 +29,11 @@ Public Class DataTests
         Add.ItemTitle.Text = "新任务"
         Add.AllNum.Text = "50"
         Add.SoUrl.Text = "https://s.1688.com/company/company_search.htm?keywords=a"
+        ' The template cannot be copied (the Data folder is gone): nothing is left behind and the cause is shown.
+        IO.Directory.Delete(Dir & "/Data", True)
+        Add.Button1.PerformClick()
+        Check(Not IO.File.Exists(Dir & "/Task/新任务.xml") And Main.Lv_List.Items.Count = 0 And Shown("新任务.mdb"), "failed copy: no task left, cause shown: " & String.Join(" / ", Messages))
+        IO.Directory.CreateDirectory(Dir & "/Data")
         Add.Button1.PerformClick()
         Pump()
         Check(IO.File.Exists(Dir & "/Task/新任务.xml") And IO.File.Exists(Dir & "/Data/新任务.mdb"), "task file and database written")

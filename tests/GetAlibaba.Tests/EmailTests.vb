@@ -30,7 +30,9 @@ Public Class EmailTests
                                   {"广州博创五金制品有限公司", "", Nothing},
                                   {"不应答公司", "http://127.0.0.1:" & CType(Hang.LocalEndpoint, Net.IPEndPoint).Port & "/", Nothing},
                                   {"已有邮箱公司", "http://www.szwj003.example.cn/", "old@example.cn"},
-                                  {"深圳天成五金制品有限公司", "http://www.szwj010.example.cn/", Nothing})
+                                  {"深圳天成五金制品有限公司", "http://www.szwj010.example.cn/", Nothing},
+                                  {"重复网址公司", "http://www.nbwj001.example.cn/", Nothing},
+                                  {"迁移网站公司", "http://www.gzwj002.example.cn/old.htm", Nothing})
         ' A filter line of 系统选项 (one pattern per line, as Config.xml holds them) skips that site.
         IO.File.WriteAllText(Dir & "/Config.xml", IO.File.ReadAllText(Dir & "/Config.xml").Replace("/athena/</EmailReURLstr>", "/athena/" & vbLf & "szwj010</EmailReURLstr>"))
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
@@ -56,7 +58,11 @@ Public Class EmailTests
         Check(E("不应答公司") = "无" And F.TextBox1.Text.Contains("达到最大用时"), "no reply within GetEmailMaxTime: 无")
         Check(E("已有邮箱公司") = "old@example.cn" And Not Requested("szwj003"), "a row with an address is left alone")
         Check(E("深圳天成五金制品有限公司") = "sales@szwj010.example.cn;" And Not Requested("www.szwj010"), "a filtered site is not fetched; Baidu gives the address")
-        Check(F.ListView1.Items.Count = 3 AndAlso F.ListView1.Items(0).SubItems(1).Text = "sales@nbwj001.example.cn;", "found addresses listed")
+        ' The site's only address is saved for another member already: no find, Baidu is asked next.
+        Check(E("重复网址公司") = "无" And Requested("wd=" & Uri.EscapeDataString("重复网址公司")), "an address saved before is not taken: " & E("重复网址公司"))
+        ' The page's meta refresh leads to a page declaring utf-8: that page is read again as utf-8.
+        Check(E("迁移网站公司") = "sales@gzwj002.example.cn;" And Requested("www.gzwj002.example.cn/index.htm"), "followed page read: " & E("迁移网站公司"))
+        Check(F.ListView1.Items.Count = 4 AndAlso F.ListView1.Items(0).SubItems(1).Text = "sales@nbwj001.example.cn;", "found addresses listed")
         Dim Doc As New Xml.XmlDocument
         Doc.Load(Dir & "/Task/邮箱.xml")
         Check(Main.Lv_List.Items(0).ImageIndex = 6 And Doc("Task")("TaskState").InnerText = "6" And F.Button1.Enabled, "task marked done")

@@ -59,6 +59,8 @@ Public Class ExportTests
         Check(Shown("成功导出Excel!"), "quick export done")
         Dim Lines As String() = IO.File.ReadAllLines(Path)
         Check(Lines(0) = " " & Header.Replace("	", "	 ") AndAlso Lines(2) = Row(2), "quick export: " & Lines(0) & " / " & Lines(2))
+        ' A cell without a value (the second record's 电话) is exported empty, not as its neighbour's text.
+        Task.DataGridView1.Rows(1).Cells(8).Value = Nothing
         For Each Ext As String In {"txt", "xls"}
             Task.高级导出功能MToolStripMenuItem.PerformClick()
             Dim Export As FrmSaveData = MyProject.Forms.FrmSaveData
@@ -75,7 +77,7 @@ Public Class ExportTests
             Export.Button2.PerformClick()
             WaitFor(Function() Export.IsDisposed, 10, "export of " & Ext)
             Lines = IO.File.ReadAllLines(Path)
-            Check(Lines.Length = 3 AndAlso Lines(0) = "公司名称	联系人	电话" AndAlso Lines(2) = "公司2	联系人2	0", Ext & " export: " & String.Join(" / ", Lines))
+            Check(Lines.Length = 3 AndAlso Lines(0) = "公司名称	联系人	电话" AndAlso Lines(2) = "公司2	联系人2	", Ext & " export: " & String.Join(" / ", Lines))
         Next
         Check(Messages.Where(Function(M) M.Contains("成功导出!")).Count() = 2, "advanced exports done")
     End Sub

@@ -175,6 +175,16 @@ Public Class FetchTests
     End Sub
 
     <Test>
+    Public Sub CollectionEndsWhenTheListRunsOutBeforeAllNum()
+        ' 6 members sell 茶叶 and 10 are asked for: the list service's second part holds none.
+        Dim Main As FrmSetup = MainWithTask("茶叶", 10)
+        Main.开始.PerformClick()
+        Dim Tab As FrmGet = TaskTab(Main)
+        WaitFor(Function() TaskFile("茶叶").Contains("<TaskState>2</TaskState>"), 40, "the task to finish")
+        Check(Tab.TextBox1.Text.Contains("列表页数据、详细数据采集完成") And TaskFile("茶叶").Contains("<FinishNum>6</FinishNum>"), "finished with the 6 members: " & TaskFile("茶叶"))
+    End Sub
+
+    <Test>
     Public Sub UnregisteredCollectionStopsAtTheTrialLimit()
         Dim Main As FrmSetup = MainWithTask("五金", 110)
         Dim P As String = Dir & "/Task/五金.xml"

@@ -64,17 +64,18 @@ Public Class RegDateTests
                                       {"szwj003", "深圳永盛五金制品有限公司", "诚信通会员", "2000年01月01日"})
         Dim F As FrmGetUserRegDate = Enterprise(Main)
         F.ToolStripTextBox1.Text = "1"
-        F.ToolStripTextBox2.Text = "1"
+        ' A negative pause (the box takes a leading minus) pauses not at all.
+        F.ToolStripTextBox2.Text = "-1"
         F.ToolStripButton1.PerformClick()
         Check(Shown("时间间隔小于200秒"), "a short pause asks first")
         WaitFor(Function() F.TextBox1.Text.Contains("全部完成"), 20, "the run to finish")
         Dim D As Dictionary(Of String, String) = Dates()
         Check(D("nbwj001") = "2016年02月02日", "date saved: " & D("nbwj001"))
         Check(F.ListView1.Items.Count = 2 AndAlso F.ListView1.Items(0).SubItems(1).Text = "宁波金鼎五金制品有限公司" AndAlso F.ListView1.Items(0).SubItems(2).Text = "2016年02月02日", "member, company, date listed")
-        ' A member page not found holds no date: the code lists and stores it empty.
-        Check(F.ListView1.Items(1).Text = "nosuch999" And F.ListView1.Items(1).SubItems(2).Text = "" And D("nosuch999") = "", "not found: empty date")
+        ' A member page not found holds no date: it is listed without one and stays null, to be read again.
+        Check(F.ListView1.Items(1).Text = "nosuch999" And F.ListView1.Items(1).SubItems(2).Text = "" And D("nosuch999") = "<null>" And Log.ToString.Contains("获取不到[诚信通开通日期]"), "not found: no date saved")
         Check(D("gzwj002") = "<null>" And D("szwj003") = "2000年01月01日" And Not Requested("gzwj002") And Not Requested("szwj003"), "only 诚信通 rows without a date are read")
-        Check(Log.ToString.Contains("连续访问 1 页，暂停1秒"), "pauses as set")
+        Check(Log.ToString.Contains("连续访问 1 页，暂停-1秒"), "the pause step ran")
         Check(F.ToolStripButton1.Enabled And Not F.ToolStripButton2.Enabled And F.ToolStripTextBox1.Enabled, "ready again, the pause settable")
         ' 查看注册时间网页 starts the credit page's address; made runnable here as the browser.
         Dim Work As String = IO.Path.Combine(IO.Path.GetTempPath(), "regdate-" & Process.GetCurrentProcess().Id)
@@ -96,7 +97,9 @@ Public Class RegDateTests
     Public Sub StopEndsTheRunAndLoginPageStopsIt()
         StartSite()
         Dim Main As FrmSetup = LayOut({"nbwj001", "宁波金鼎五金制品有限公司", "诚信通会员", Nothing},
-                                      {"gzwj002", "广州恒达五金制品有限公司", "诚信通会员", Nothing})
+                                      {"gzwj002", "广州恒达五金制品有限公司", "诚信通会员", Nothing},
+                                      {"szwj003", "深圳永盛五金制品有限公司", "诚信通会员", Nothing},
+                                      {"nosuch999", "无此会员公司", "诚信通会员", Nothing})
         Dim F As FrmGetUserRegDate = Enterprise(Main)
         F.ToolStripTextBox1.Text = "1"
         F.ToolStripTextBox2.Text = "2"
@@ -105,12 +108,20 @@ Public Class RegDateTests
         F.ToolStripButton2.PerformClick()
         Pump(2500)
         Check(Dates()("gzwj002") = "<null>" And Not Requested("gzwj002") And F.ToolStripButton1.Enabled, "stopped before the next member")
+        ' Stop during the pause, then start at once: only the new run reads the members left.
+        F.ToolStripButton1.PerformClick()
+        WaitFor(Function() F.TextBox1.Text.Contains("暂停2秒"), 20, "the pause after gzwj002")
+        F.ToolStripButton2.PerformClick()
+        F.ToolStripButton1.PerformClick()
+        WaitFor(Function() F.TextBox1.Text.Contains("全部完成"), 20, "the new run to finish")
+        Pump(2500)
+        Check(Requests.Where(Function(L) L.Contains("szwj003.1688.com/page/creditdetail")).Count() = 1 And Dates()("szwj003") = "2018年04月04日", "one run after the restart")
         ' A session the site does not know: its login page stops the run and opens the sign-in window.
         aspcookies = "site_session=none"
         F.ToolStripButton1.PerformClick()
         WaitFor(Function() Log.ToString.Contains("请重新登录"), 20, "the login page")
-        Check(MyProject.Forms.FrmIE.Visible And MyProject.Forms.FrmIE.txtUrl.Text = "https://gzwj002.1688.com/page/creditdetail.htm", "sign-in window at the page")
-        Check(Dates()("gzwj002") = "<null>" And F.ToolStripButton1.Enabled And Not F.ToolStripButton2.Enabled And F.ToolStripTextBox2.Enabled, "row left, run ended")
+        Check(MyProject.Forms.FrmIE.Visible And MyProject.Forms.FrmIE.txtUrl.Text = "https://nosuch999.1688.com/page/creditdetail.htm", "sign-in window at the page")
+        Check(Dates()("nosuch999") = "<null>" And F.ToolStripButton1.Enabled And Not F.ToolStripButton2.Enabled And F.ToolStripTextBox2.Enabled, "row left, run ended")
         F.Close()
     End Sub
 End Class

@@ -58,6 +58,8 @@ Public Class TimerTests
         SetTime(T, New Date(2030, 5, 6, 8, 30, 45))
         T.IFReturn.Checked = False
         T.IfShowDown.Checked = True
+        ' A task times file gone missing is written anew.
+        IO.File.Delete(IO.Path.Combine(Dir, "TaskTimes.xml"))
         T.Button4.PerformClick()
         Pump()
         Check(Shown("信息保存成功!") And T.IsDisposed, "saved and closed")
@@ -103,11 +105,16 @@ Public Class TimerTests
     Public Sub OneByOneStartsEachTaskWhenThePreviousEndsThenShutsDown()
         Dim Log As String = StandInShutdown()
         Offline()
-        ' Each task's list is already walked and collected: once started it ends as complete.
-        For Each Name As String In {"甲", "乙"}
-            WriteTask(Name, 0, 1, 0)
-            Call New Cls_Data().AccessData_Save(NewDatabase(Name), "pagelist", "company,alibabaid,wangwang,userId,flag", "'" & Name & "公司','a','w','1',1")
+        ' 甲's 11 listed members cannot be reached (no site): it stops as unreachable on its worker
+        ' thread. 乙's list is already walked and collected: once started it ends as complete.
+        WriteTask("甲", 0, 20, 0)
+        Dim Db As String = NewDatabase("甲")
+        For i As Integer = 1 To 11
+            Call New Cls_Data().AccessData_Save(Db, "pagelist", "company,alibabaid,wangwang,userId,flag", "'甲公司" & i & "','a" & i & "','w','1',0")
         Next
+        WriteTask("乙", 0, 1, 0)
+        Call New Cls_Data().AccessData_Save(NewDatabase("乙"), "pagelist", "company,alibabaid,wangwang,userId,flag", "'乙公司','a','w','1',1")
+        IO.File.WriteAllText(Dir & "/Config.xml", IO.File.ReadAllText(Dir & "/Config.xml").Replace("<JianGeTime>70</JianGeTime>", "<JianGeTime>0</JianGeTime>"))
         Dim Main As FrmSetup = MyProject.Forms.FrmSetup
         Main.Show()
         WaitFor(Function() Not MyProject.Forms.FrmIE.WebBrowser1.IsBusy, 10, "the sign-in page")
@@ -121,7 +128,8 @@ Public Class TimerTests
         WaitFor(Function() Main.TabControl.TabPages.ContainsKey("甲"), 6, "the first task")
         Check(Not Main.TabControl.TabPages.ContainsKey("乙") And Main.ToolStripStatusLabel1.Text = "任务定时器,共有任务 2 个,已运行 1 个", "only the first task started")
         WaitFor(Function() Main.TabControl.TabPages.ContainsKey("乙"), 10, "the second task")
-        Check(State("甲") = 2, "the second started after the first had ended")
+        Dim First As FrmGet = Main.TabControl.TabPages("甲").Controls.OfType(Of FrmGet)().First()
+        Check(State("甲") = 2 And First.TextBox1.Text.Contains("连续访问10页"), "the second started after the first had stopped as unreachable")
         WaitFor(Function() IO.File.Exists(Log), 10, "the shutdown request")
         Check(State("乙") = 2 And Main.TaskHash.Count = 0 And Main.ToolStripStatusLabel1.Text = "任务定时器中任务已全部运行", "shutdown asked once both tasks ended")
     End Sub
