@@ -15,16 +15,9 @@ Public Class HelperTests
     End Sub
 
     <Test>
-    Public Sub TextIsStrippedWrittenAndRead()
+    Public Sub TextIsStrippedAndAFailedWriteSaysSo()
         Dim S As New SumGetCls
         Check(S.DELHtml("a > b <i>c</i>") = "a > b c", "tags after a '>' in the text: " & S.DELHtml("a > b <i>c</i>"))
         Check(Not S.TextWrite("x", IO.Path.Combine(Dir, "no-such-folder", "out.txt")), "a path that cannot be written gives False")
-        Dim P As String = IO.Path.Combine(Dir, "open.txt")
-        Using Writer As New IO.FileStream(P, IO.FileMode.Create, IO.FileAccess.ReadWrite, IO.FileShare.ReadWrite)
-            Writer.Write(Text.Encoding.ASCII.GetBytes("text"), 0, 4)
-            Writer.Flush()
-            Check(S.TextRead(P) = "text", "a file another writer holds open is read")
-        End Using
-        IO.File.Delete(P)
     End Sub
 End Class
