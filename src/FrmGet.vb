@@ -1602,7 +1602,7 @@ Poll:
 
         If Not PhoneList(2) = "" Then
 
-            If Len(QH) = 2 Or Len(QH) = 3 And (Not QH = "010" And Not QH = "021" And Not QH = "022" And Not QH = "023" And Not QH = "024" And Not QH = "025" And Not QH = "026" And Not QH = "027" And Not QH = "028" And Not QH = "029") Then
+            If Len(QH) = 2 Or Len(QH) = 3 And (Not QH = "010" And Not QH = "020" And Not QH = "021" And Not QH = "022" And Not QH = "023" And Not QH = "024" And Not QH = "025" And Not QH = "026" And Not QH = "027" And Not QH = "028" And Not QH = "029") Then
                 Temp_Str = "0" & QH & HM
             Else
                 Temp_Str = QH & HM
