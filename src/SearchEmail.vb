@@ -202,8 +202,8 @@ Public Class SearchEmail
         End If
     End Function
     ''' <summary>
-    ''' The addresses on a Baidu result page. Highlight tags are stripped so an address broken up by
-    ''' them reads as one string for GetEmail.
+    ''' The addresses on a Baidu result page, or "" when none of them is new (HasNewEmail). Highlight
+    ''' tags are stripped so an address broken up by them reads as one string for GetEmail.
     ''' </summary>
     Private Function BaiduEmail(ByVal co As String) As String
         co = Replace(co.ToLower, "<font color=#C60A00>", "")
@@ -211,7 +211,8 @@ Public Class SearchEmail
         co = Replace(co, "</font>", "")
         co = Replace(co, "<em>", "")
         co = Replace(co, "</em>", "")
-        Return New SumGetCls().GetEmail(co)
+        Dim Found As String = New SumGetCls().GetEmail(co)
+        Return If(HasNewEmail(Found), Found, "")
     End Function
     Private Sub SearchToBaidu(ByVal ID As Integer, ByVal CompanyNameStr As String)
         On Error Resume Next
@@ -227,7 +228,7 @@ Public Class SearchEmail
         End If
         Dim str As String = ""
         str = BaiduEmail(co)
-        If Not HasNewEmail(str) Then
+        If str = "" Then
             If IFSearchLinkMan Then
                 UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & Uri.EscapeDataString(CompanyNameStr) & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
                 AddItem("状态", "以公司名称为关键词查不到邮箱，将以个人姓名为关键词查询:" & UrlStr, "", "")
@@ -237,7 +238,7 @@ Public Class SearchEmail
                 co = ""
             End If
         End If
-        If HasNewEmail(str) Then
+        If str <> "" Then
             SaveEmailToData(str, ID, CompanyNameStr)
         Else
             AddItem("状态", CompanyNameStr & " 搜索不到邮箱，继续下一个", "", "")
