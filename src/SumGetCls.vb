@@ -4,7 +4,6 @@ Imports System.Math
 Imports System.Text
 Imports System.IO
 Imports System.Net
-Imports GetAlibaba.FunctionCls
 
 ''' <summary>
 ''' Scraping helpers. Most members use On Error Resume Next, so a failing step is skipped and the
