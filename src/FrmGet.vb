@@ -111,7 +111,7 @@ Public Class FrmGet
     ''' <summary>
     ''' Single entry point for every screen update coming from the worker threads. Str selects the
     ''' action and Str2 carries its payload. Invoke blocks the worker until the UI thread has run
-    ''' the update. An error inside any case silently skips the rest of that case.
+    ''' the update. An error inside a case skips only the failing statement (On Error Resume Next).
     ''' </summary>
     Private Sub AddItem1(ByVal [Str] As String, ByVal Str2 As String)
         On Error Resume Next
@@ -435,8 +435,7 @@ Public Class FrmGet
     Private Sub LoadData_PageList()
         On Error Resume Next
         Dim cData As New Cls_Data
-        Dim dv As New DataView
-        dv = cData.AccessData_Search(strConTask, "pageList", "", "")
+        Dim dv As DataView = cData.AccessData_Search(strConTask, "pageList", "", "")
         dv.Sort = "id asc"
 
         Dim ionRow As Int16 = dv.Count - 1
@@ -476,8 +475,7 @@ Poll:
             End If
 
             Dim cData As New Cls_Data
-            Dim dv As New DataView
-            dv = cData.AccessData_Search(strConTask, "pagelist", "", "flag=0")
+            Dim dv As DataView = cData.AccessData_Search(strConTask, "pagelist", "", "flag=0")
 
             dv.Sort = "id asc"
             ' No pending rows. It finishes when this session's count has reached AllNum or the
@@ -635,14 +633,13 @@ Poll:
         Dim MyDataAp As New OleDb.OleDbDataAdapter(SqlQuery, Conn)
         Dim MydataSet As New DataSet()
         MyDataAp.Fill(MydataSet, "DataList")
-        Dim dt As New DataTable
-        dt = MydataSet.Tables("DataList")
+        Dim dt As DataTable = MydataSet.Tables("DataList")
 
         Dim dv As New DataView
         dv.Table = dt
         dv.Sort = "id asc"
 
-        Dim ionRow, ionCol As Integer
+        Dim ionRow As Integer
         ionRow = dv.Count - 1
 
 
@@ -738,7 +735,7 @@ Poll:
 
         If JianGeTime > 0 And OpenWebNum >= GetNum Then
             AddItem1("状态", vbCrLf & Now & " 打开网页达到 " & GetNum & " 个,暂停 " & JianGeTime & " 秒后继续采集" & vbCrLf)
-            Threading.Thread.Sleep(CInt(JianGeTime) * 1000)
+            Threading.Thread.Sleep(JianGeTime * 1000)
             OpenWebNum = 0
 
         End If
@@ -770,14 +767,14 @@ Poll:
         PageCode = aa.GetHtmlCode(PageUrl, "utf8", aspcookies, PageUrl).Trim
 
         Dim Spm As String = ""
-        Dim Requestld As String = ""
+        Dim RequestId As String = ""
         Spm = aa.GetRegValue(PageCode, "(?<=fcaReport.htm\?spm\=).*?(?=(\&|$))")
-        Requestld = aa.GetRegValue(PageCode, "(?<=requestId\=).*?(?=(\&|$))")
+        RequestId = aa.GetRegValue(PageCode, "(?<=requestId\=).*?(?=(\&|$))")
         Dim Sessionid As String = ""
         Sessionid = aa.GetRegValue(PageCode, "(?<=sessionId"":"").*?(?=(""|$))")
 
         If IfTrySoft = True Then
-            AddItem1("状态", Now & " _spm=" & Spm & vbCrLf & "_requestId=" & Requestld & "_sessionId=" & Sessionid)
+            AddItem1("状态", Now & " _spm=" & Spm & vbCrLf & "_requestId=" & RequestId & "_sessionId=" & Sessionid)
         End If
 
         ' Page placeholder used by SearchList. An address without "beginPage=1" fetches the same
@@ -793,7 +790,7 @@ Poll:
         LoadData_PageList() '加载列表页数据
 
 
-        SearchList(PageUrl, Spm, Requestld, Sessionid)
+        SearchList(PageUrl, Spm, RequestId, Sessionid)
     End Sub
 
     '输入输出网址访问
@@ -804,7 +801,7 @@ Poll:
         End If
         ' The walk ends when the entries seen reach AllNum, when more than 999 records are saved,
         ' or when PageID passes 100.
-        If CInt(count_ListPageGetAlibabaId) >= XML_AllNum Or GetAllNum > 999 Or PageID > 100 Then
+        If count_ListPageGetAlibabaId >= XML_AllNum Or GetAllNum > 999 Or PageID > 100 Then
             listPageGetOver = True
             AddItem1("列表页完成", Now & " 列表采集完成，共采集到 " & count_ListPageGetAlibabaId & " 个会员企业数据，")
             Exit Sub
@@ -860,21 +857,20 @@ Poll:
 
             ' The userIds of the first batch, joined with commas, so the second request does not
             ' return them again.
-            Dim jjUserid As String = IOData.GetRegexString(StrCode, "(?<=""userId"":"").*?(?=(""|$))")
-            jjUserid = jjUserid.Replace(vbCrLf, ",")
-            Dim i, Dcode As Integer, para9Str As String
+            Dim excludeUserIds As String = IOData.GetRegexString(StrCode, "(?<=""userId"":"").*?(?=(""|$))")
+            excludeUserIds = excludeUserIds.Replace(vbCrLf, ",")
+            Dim i, Dcode As Integer
             Dcode = UBound(strArray)
             For i = 0 To Dcode
                 If SoTrue = False Then
                     Exit Sub
                 End If
 
-                para9Str = strArray(i)
-                getListPageInfo(para9Str) '获取列表页数据
+                getListPageInfo(strArray(i)) '获取列表页数据
 
             Next
 
-            Url = NextUrl.Replace("s.1688.com/company/company_search.htm?", "search.1688.com/service/companySearchBusinessService?spm=" & _spm & "&requestId=" & _requestId & "&sessionId=" & _sessionId & "&async=true&n=y&netType=16&asyncCount=14&pageSize=20&startIndex=6&excludeCompanyUserIds=" & jjUserid & "&")
+            Url = NextUrl.Replace("s.1688.com/company/company_search.htm?", "search.1688.com/service/companySearchBusinessService?spm=" & _spm & "&requestId=" & _requestId & "&sessionId=" & _sessionId & "&async=true&n=y&netType=16&asyncCount=14&pageSize=20&startIndex=6&excludeCompanyUserIds=" & excludeUserIds & "&")
             If IfTrySoft = True Then AddItem1("状态", vbCrLf & "第" & PageID & "页,第2次网址：" & Url)
 
             StrCode = IOData.GetHtmlCode(Url, "utf8", aspcookies, Url).Trim
@@ -911,8 +907,7 @@ Poll:
                 If SoTrue = False Then
                     Exit Sub
                 End If
-                Dim para9Str2 As String = strArray(i)
-                getListPageInfo(para9Str2) '获取列表页数据
+                getListPageInfo(strArray(i)) '获取列表页数据
             Next
 
 
@@ -974,8 +969,8 @@ Poll:
                 End If
 
                 Dim userID As String = ""
-                Dim contact As String = ""
-                Dim _address As String = ""
+                Dim alibabaid As String = ""
+                Dim comName As String = ""
                 Dim Str As String = Ddivice(i)
 
                 userID = IOData.GetRegValue(Str, "(?<=companyid="").*?(?= (""|$))") '列表里也有
@@ -987,27 +982,27 @@ Poll:
                 winwin = IOData.GetRegValue(Str, "(?<=id':').*?(?=('|$))")
                 If winwin.Length > 100 Then winwin = ""
 
-                _address = IOData.GetRegValue(Str, "(?<=gotodetail=""2"" >).*?(?=(</a>|$))")
-                contact = IOData.GetRegValue(Str, "(?<=href=""https://).*?(?=(.1688.com"" gotodetail=""2""|$))") '列表里也有
+                comName = IOData.GetRegValue(Str, "(?<=gotodetail=""2"" >).*?(?=(</a>|$))")
+                alibabaid = IOData.GetRegValue(Str, "(?<=href=""https://).*?(?=(.1688.com"" gotodetail=""2""|$))") '列表里也有
 
                 ' The member ID is the shop subdomain, with ".cn" removed.
-                contact = contact.Replace(".cn", "").Trim
-                If contact.Length > 100 Then contact = ""
+                alibabaid = alibabaid.Replace(".cn", "").Trim
+                If alibabaid.Length > 100 Then alibabaid = ""
                 If IfTrySoft = True Then
-                    AddItem1("状态2", "列表类型：" & code & vbCrLf & "公司名称：" & _address & vbCrLf & "会员账户：" & contact & vbCrLf)
+                    AddItem1("状态2", "列表类型：" & code & vbCrLf & "公司名称：" & comName & vbCrLf & "会员账户：" & alibabaid & vbCrLf)
 
                 Else
-                    AddItem1("状态2", Now & " 正在提取列表页数据" & vbCrLf & "公司名称：" & _address & vbCrLf & "阿里账户：" & contact & vbCrLf & "旺旺号：" & winwin & vbCrLf)
+                    AddItem1("状态2", Now & " 正在提取列表页数据" & vbCrLf & "公司名称：" & comName & vbCrLf & "阿里账户：" & alibabaid & vbCrLf & "旺旺号：" & winwin & vbCrLf)
                 End If
                 ' An entry without a member ID is skipped and reported with the duplicate message.
-                If contact = "" Then
+                If alibabaid = "" Then
                     AddItem1("状态2", Now & " 已经保存在数据库，过滤重复不再保存。")
 
                 Else
                     ' SelectData is True only when the member ID is not yet in pagelist.
-                    If SelectData(contact) Then
-                        Dim PageId As String = SaveData_PageList(_address, contact, winwin, userID) '保存数据
-                        AddItem1("显示2", _address & "|||" & contact & "|||" & winwin & "|||0|||" & PageId)
+                    If SelectData(alibabaid) Then
+                        Dim pageListId As String = SaveData_PageList(comName, alibabaid, winwin, userID) '保存数据
+                        AddItem1("显示2", comName & "|||" & alibabaid & "|||" & winwin & "|||0|||" & pageListId)
                     End If
                 End If
 
@@ -1068,8 +1063,8 @@ Poll:
             AddItem1("状态2", Now & " 已经保存在数据库，过滤重复不再保存。")
         Else
             If SelectData(alibabaid) Then
-                Dim PageId As String = SaveData_PageList(comName, alibabaid, wwwd, userId) '保存数据
-                AddItem1("显示2", comName & "|||" & alibabaid & "|||" & wwwd & "|||0|||" & PageId)
+                Dim pageListId As String = SaveData_PageList(comName, alibabaid, wwwd, userId) '保存数据
+                AddItem1("显示2", comName & "|||" & alibabaid & "|||" & wwwd & "|||0|||" & pageListId)
                 count_ListPageGetAlibabaId += 1
             Else
                 AddItem1("状态2", Now & " " & alibabaid & "已经保存到数据库，过滤重复会员，公司名称：" & comName)
@@ -1319,7 +1314,6 @@ Poll:
 
         ' Falls back to the contact page address itself.
         If siteUrl = "" Then
-            siteUrl = URL
             siteUrl = Replace(URL, "?fromSite=company_site&tab=companyWeb_contact", "")
         End If
 
@@ -1368,7 +1362,7 @@ Poll:
         Dim companyMode As String = ""
         Dim RegAddress As String = ""
         ' Extended details need two more fetches: the credit page, then the company profile page
-        ' whose address is taken from a link on it. If no link is found, bb is only the fixed
+        ' whose address is taken from a link on it. If no link is found, profileUrl is only the fixed
         ' prefix.
         If XML_IfGetCompanyInfo = True Then
 
@@ -1376,50 +1370,50 @@ Poll:
             If companycontext = "" Then companycontext = _S.GetContent(StrCode, "<span class=""year-number"">", "</span>", 0)
 
             Dim web As String = "https://" & _alibabaid & ".1688.com/page/creditdetail.htm"
-            Dim aa As String = _S.GetHtmlCode(web, "gb2312", aspcookies, web)
-            Dim bb As String = _S.GetContent(aa, "https://corp.1688.com/page/index.htm", """", 0)
-            bb = "https://corp.1688.com/page/index.htm" & bb
+            Dim creditHtml As String = _S.GetHtmlCode(web, "gb2312", aspcookies, web)
+            Dim profileUrl As String = _S.GetContent(creditHtml, "https://corp.1688.com/page/index.htm", """", 0)
+            profileUrl = "https://corp.1688.com/page/index.htm" & profileUrl
 
 
-            AddItem1("状态", Now & " 采集企业介绍:" & bb)
-            Dim cc As String = _S.GetHtmlCode(bb, "gb2312", aspcookies, web)
-            companyMode = _S.GetContent(cc, "经营模式:</p>", "</p>", 0)
+            AddItem1("状态", Now & " 采集企业介绍:" & profileUrl)
+            Dim profileHtml As String = _S.GetHtmlCode(profileUrl, "gb2312", aspcookies, web)
+            companyMode = _S.GetContent(profileHtml, "经营模式:</p>", "</p>", 0)
             companyMode = _S.DELHtml(companyMode).Trim
-            RegAddress = _S.GetContent(cc, "公司注册地:</p>", "</p>", 0)
+            RegAddress = _S.GetContent(profileHtml, "公司注册地:</p>", "</p>", 0)
             RegAddress = _S.DELHtml(RegAddress).Trim
 
-            Product = _S.GetContent(cc, "主营产品或服务:</p>", "<tr class=""content-info"">", 0)
+            Product = _S.GetContent(profileHtml, "主营产品或服务:</p>", "<tr class=""content-info"">", 0)
 
             Product = _S.GetContent(Product, "<p>", "</p>", 0).Trim : Product = _S.DELHtml(Product)
             Product = _S.DELSpace(Product).Trim
 
-            Industry = _S.GetContent(cc, "<em>商品数量 : </em>", "</div>", 0) : Industry = _S.GetContent(Industry, "<span>", "</span>", 0)
+            Industry = _S.GetContent(profileHtml, "<em>商品数量 : </em>", "</div>", 0) : Industry = _S.GetContent(Industry, "<span>", "</span>", 0)
 
 
-            ' CompanyType, RegDate and RegCapital come from the credit page (aa); the other
-            ' details come from the profile page (cc).
-            CompanyType = _S.GetContent(aa, "注册地址：</p></td>", "</td>", 0)
+            ' CompanyType, RegDate and RegCapital come from the credit page (creditHtml); the other
+            ' details come from the profile page (profileHtml).
+            CompanyType = _S.GetContent(creditHtml, "注册地址：</p></td>", "</td>", 0)
 
             CompanyType = _S.GetContent(CompanyType, "<span class=""tb-value-data"">", "</span>", 0)
-            RegDate = _S.GetContent(aa, "成立时间：</p></td>", "</td>", 0)
+            RegDate = _S.GetContent(creditHtml, "成立时间：</p></td>", "</td>", 0)
             RegDate = _S.GetContent(RegDate, "<span class=""tb-value-data"">", "</span>", 0)
 
-            RegCapital = _S.GetContent(aa, "经营范围：</p></td>", "</td>", 0)
+            RegCapital = _S.GetContent(creditHtml, "经营范围：</p></td>", "</td>", 0)
             RegCapital = _S.GetContent(RegCapital, "<span class=""tb-value-data"" title=""", """", 0)
 
-            Employee = _S.GetContent(cc, "<p>工商注册号/统一社会信用代码:</p>", "</tr>", 0)
+            Employee = _S.GetContent(profileHtml, "<p>工商注册号/统一社会信用代码:</p>", "</tr>", 0)
             Employee = _S.GetContent(Employee, "<p>", "</p>", 0).Trim
 
-            Corporation = _S.GetContent(cc, "法定代表人:</p>", "<tr class=""content-info"">", 0)
+            Corporation = _S.GetContent(profileHtml, "法定代表人:</p>", "<tr class=""content-info"">", 0)
             Corporation = _S.GetContent(Corporation, "<p>", "</p>", 0).Trim
 
-            MostlyClient = _S.GetContent(cc, "企业类型:</p>", "<tr class=""content-info"">", 0)
+            MostlyClient = _S.GetContent(profileHtml, "企业类型:</p>", "<tr class=""content-info"">", 0)
             MostlyClient = _S.GetContent(MostlyClient, "<p>", "</p>", 0).Trim
 
-            Turnover = _S.GetContent(cc, "<em>营业期限 : </em>", "</div>", 0)
+            Turnover = _S.GetContent(profileHtml, "<em>营业期限 : </em>", "</div>", 0)
             Turnover = _S.GetContent(Turnover, "<span>", "</span>", 0)
 
-            DealAddress = _S.GetContent(cc, "<em>登记机关 : </em>", "</div>", 0)
+            DealAddress = _S.GetContent(profileHtml, "<em>登记机关 : </em>", "</div>", 0)
             DealAddress = _S.GetContent(DealAddress, "<span>", "</span>", 0)
 
         End If
@@ -1495,17 +1489,17 @@ Poll:
             Industry = Replace(Industry, "&mdash;", "")
             Industry = Replace(Industry, " ", "")
 
-            Dim RegAddressStr As String = ""
+            Dim marketsStr As String = ""
 
             Dim Qname As String() = Split(Markets, " ")
 
             For i As Integer = 0 To UBound(Qname)
                 Dim ss As String = Qname(i)
                 If ss <> "" Then
-                    RegAddressStr = RegAddressStr & ss & ";"
+                    marketsStr = marketsStr & ss & ";"
                 End If
             Next
-            Markets = _S.DELSpace(RegAddressStr)
+            Markets = _S.DELSpace(marketsStr)
 
 
             ' Spaces between duties become ";".
@@ -1697,8 +1691,7 @@ there:
     Private Sub openWebUrl()
         On Error Resume Next
         Dim zx As Int16 = ListView1.SelectedItems(0).Index
-        Dim url As String = ""
-        url = ListView1.Items(zx).SubItems(3).Text
+        Dim url As String = ListView1.Items(zx).SubItems(3).Text
 
         If url <> "" Then
 
@@ -1800,7 +1793,7 @@ there:
     End Sub
 
     Private Sub 导出保存到ExcelOToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 导出保存到ExcelOToolStripMenuItem.Click
-        PrintListView()
+        PrintDataGridView()
     End Sub
 
 
@@ -1809,7 +1802,7 @@ there:
     ''' sheet through Excel automation, so Excel must be installed. Headers get a leading apostrophe
     ''' so Excel keeps them as text.
     ''' </summary>
-    Private Sub PrintListView()
+    Private Sub PrintDataGridView()
         On Error Resume Next
         Dim savef As New SaveFileDialog
         savef.Title = "导出为Excel工作表..."
@@ -1838,9 +1831,8 @@ there:
 
 
         For col As Integer = 0 To Me.DataGridView1.ColumnCount - 1
-            Dim cc As String = Me.DataGridView1.Columns(col).HeaderText
             intColumns = intColumns + 1
-            sheet.Cells(1, intColumns) = "'" & cc
+            sheet.Cells(1, intColumns) = "'" & Me.DataGridView1.Columns(col).HeaderText
         Next
 
         ' Count - 2 leaves out the grid's empty new-row line at the end, whose cells hold no
@@ -1955,9 +1947,7 @@ there:
         If Str = "" Or Str Is Nothing Then
             ReplaceStr = ""
         Else
-            Dim Temp1 As String = Str.Trim
-
-            ReplaceStr = Temp1
+            ReplaceStr = Str.Trim
         End If
     End Function
 

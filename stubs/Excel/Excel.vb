@@ -1,5 +1,5 @@
 ' Stand-in for the Excel host program (there is no COM and no Excel here): only the members
-' FrmGet.PrintListView and FrmSaveData.ToExcel / SavetoE call. It keeps the cells it is given and
+' FrmGet.PrintDataGridView and FrmSaveData.ToExcel / SavetoE call. It keeps the cells it is given and
 ' writes them into the workbook file on Save / SaveAs as plain tab-separated text; Open reads such
 ' a file (the copied Mode.xls template) back into the first sheet.
 Namespace Global.Excel
