@@ -25,17 +25,17 @@ Public Class FrmBars
                         Me.TextBox1.AppendText(Str2)
                     Case "进度"
                         Dim MySearchNum As String() = Split(Str2, "||")
-                        Dim ChangeNum As Short = MySearchNum(0)
-                        Dim OldNum As Short = MySearchNum(1)
+                        Dim NowNum As Short = MySearchNum(0)
+                        Dim AllNum As Short = MySearchNum(1)
                         Dim BL As Integer
-                        ' OldNum is never 0 here, because Search stops early when there are no
+                        ' AllNum is never 0 here, because Search stops early when there are no
                         ' URLs. Example: "2||4" gives 50. Values over the Short range throw and
                         ' are swallowed by the empty Catch.
-                        BL = Math.Round(ChangeNum / OldNum * 100, 2)
+                        BL = Math.Round(NowNum / AllNum * 100, 2)
                         If BL > 100 Then
                             BL = 100
                         End If
-                        Me.Label1.Text = "共有任务 " & OldNum & " 个,正在生成第 " & ChangeNum & " 个任务..."
+                        Me.Label1.Text = "共有任务 " & AllNum & " 个,正在生成第 " & NowNum & " 个任务..."
                         Me.ProgressBar1.Value = BL
                     Case "保存"
                         Dim Str3() As String = Split(Str2, "||")
@@ -121,16 +121,15 @@ Public Class FrmBars
         URL1 = Split(T_MakeMSearchUrl, "https://")
         Key1 = Split(T_MakeMSearchName, ";")
         Dim UrlNum1 As Integer
-        Dim KeyNum1 As Integer
         UrlNum1 = UBound(URL1)
-        KeyNum1 = UBound(Key1)
         If UrlNum1 = 0 Then
             AddItem("完成", "")
             Exit Sub
         End If
         For I As Integer = 0 To UrlNum1
             AddItem("进度", I & "||" & UrlNum1)
-            ' Keeps five seconds between fetches; the first fetch is not delayed.
+            ' Waits five seconds before each address; entry 0 is the text before the first "https://",
+            ' so the first fetch waits too.
             If I > 0 Then '每个搜索之间间隔5秒
                 System.Threading.Thread.Sleep(5000)
             End If
@@ -193,26 +192,26 @@ Public Class FrmBars
         Dim MyClientNumber As String
         MyClientNumber = MakeClientNumber()
         Try
-            Dim OldFileName1 As String = System.Windows.Forms.Application.StartupPath & "\Task\" & MyClientNumber & ".xml"
+            Dim TaskPath As String = System.Windows.Forms.Application.StartupPath & "\Task\" & MyClientNumber & ".xml"
             Dim DbPath As String = System.Windows.Forms.Application.StartupPath & "\Data\" & MyClientNumber & ".mdb"
             ' A name clash ends here without a file, a list entry or any message.
-            If Dir(OldFileName1) <> "" Then
+            If Dir(TaskPath) <> "" Then
                 Exit Sub
             End If
             ' The database is copied from the Mode.dll template first, so a failed copy leaves no
             ' XML or list entry behind.
             FileCopy(System.Windows.Forms.Application.StartupPath & "\Mode.dll", DbPath)
-            Dim writer As New Xml.XmlTextWriter(OldFileName1, Nothing)
+            Dim writer As New Xml.XmlTextWriter(TaskPath, Nothing)
             writer.Formatting = Xml.Formatting.Indented
             writer.WriteStartDocument()
             writer.WriteComment("阿里巴巴会员信息采集软件任务属性,下载地址：Http://www.vendor-site.example")
             writer.WriteStartElement("Task")
             writer.WriteAttributeString("Version", "10.9")
-            Dim TempXXX As String = TaskTitle2
+            Dim TaskName As String = TaskTitle2
             ' Brackets are removed only from the shown name; ItemContext keeps the raw title.
-            TempXXX = Replace(TempXXX, "[", "")
-            TempXXX = Replace(TempXXX, "]", "")
-            writer.WriteElementString("TaskName", TempXXX)
+            TaskName = Replace(TaskName, "[", "")
+            TaskName = Replace(TaskName, "]", "")
+            writer.WriteElementString("TaskName", TaskName)
             writer.WriteElementString("SearchType", "Co")
             writer.WriteElementString("AllNum", AllNum)
             writer.WriteElementString("FinishNum", "0")
@@ -231,18 +230,18 @@ Public Class FrmBars
             writer.WriteEndDocument()
             writer.Flush()
             writer.Close()
-            Dim ItemContext As String
+            Dim IfGetCompany As String
             If GetIFGetGSJS1 = True Then
-                ItemContext = "是"
+                IfGetCompany = "是"
             Else
-                ItemContext = "否"
+                IfGetCompany = "否"
             End If
-            Dim ListItemX1 As ListViewItem = My.Forms.FrmSetup.Lv_List.Items.Add(TempXXX, 0)
+            Dim ListItemX1 As ListViewItem = My.Forms.FrmSetup.Lv_List.Items.Add(TaskName, 0)
             ' Sub-item order follows the list columns and repeats the values written to the XML.
-            ListItemX1.SubItems.AddRange(New String() {AllNum, 0, 0, "00:00:00", ItemContext, TaskTitle2 & " 建立时间：" & Now(), DbPath})
+            ListItemX1.SubItems.AddRange(New String() {AllNum, 0, 0, "00:00:00", IfGetCompany, TaskTitle2 & " 建立时间：" & Now(), DbPath})
             ListItemX1.SubItems.Add(SoURL1)
             ListItemX1.SubItems.Add("True")
-            ListItemX1.Tag = OldFileName1
+            ListItemX1.Tag = TaskPath
             AddItem("显示", "  建立任务成功！" & vbCrLf)
         Catch ex As Exception
             AddItem("显示", "  建立任务失败！" & ex.Message & vbCrLf)

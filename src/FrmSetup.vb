@@ -14,15 +14,15 @@ Public Class FrmSetup
         '文件列表
         Try
 
-            Dim oDir, oFileInfo As IO.DirectoryInfo
+            Dim oDir As IO.DirectoryInfo
             Dim oFile As IO.FileInfo
             oDir = New IO.DirectoryInfo(Patha)
             For Each oFile In oDir.GetFiles
                 If LCase("*" + Path.GetExtension(oFile.FullName)) = "*.xml" Then
-                    Dim ab As String
-                    ab = Patha & oFile.Name
-                    updatexml(ab)
-                    ReadXml(ab)
+                    Dim TaskFile As String
+                    TaskFile = Patha & oFile.Name
+                    updatexml(TaskFile)
+                    ReadXml(TaskFile)
                 End If
             Next
 
@@ -83,7 +83,7 @@ Public Class FrmSetup
     Private Sub ReadXml(ByVal fileName As String)
         Try
             Dim xmlDoc As New XmlDocument()
-            Dim TaskName, AllNum, FinishNum, Plan, LossTime, ItemContext, SoUrl, CompanyType As String
+            Dim TaskName, AllNum, FinishNum, Plan, LossTime, ItemContext, SoUrl As String
             Dim TaskState As Integer
             Dim IfGetCompanyInfo As Boolean
             Dim DbPath As String
@@ -128,7 +128,7 @@ Public Class FrmSetup
 
     Private Sub ViewData()
         On Error Resume Next
-        Dim Temp_oListViewItem As TabPage
+        Dim Temp_TabPage As TabPage
         If Lv_List.SelectedItems.Count = 0 Then Exit Sub
         Dim I As Integer = Lv_List.SelectedItems(0).Index
         Dim Temp_FilePath As String = Lv_List.Items(I).Tag
@@ -138,9 +138,9 @@ Public Class FrmSetup
             Exit Sub
         End If
         TabControl.Focus() ' Mono's TabControl fails to show a page added after removing the one that holds the focus
-        For Each Temp_oListViewItem In TabControl.TabPages
-            If Temp_oListViewItem.Tag = Temp_FilePath Then
-                TabControl.TabPages.Remove(Temp_oListViewItem)
+        For Each Temp_TabPage In TabControl.TabPages
+            If Temp_TabPage.Tag = Temp_FilePath Then
+                TabControl.TabPages.Remove(Temp_TabPage)
             End If
         Next
         Dim tp As New TabPage(Temp_Text)
@@ -204,12 +204,12 @@ Public Class FrmSetup
             TaskHash.Add(Temp_FilePath, Temp_Text)
         End If
         Call EditTaskState(Temp_FilePath, "1")
-        Dim Temp_oListViewItem As TabPage
+        Dim Temp_TabPage As TabPage
         TabControl.Focus() ' Mono's TabControl fails to show a page added after removing the one that holds the focus
-        For Each Temp_oListViewItem In TabControl.TabPages
-            If Temp_oListViewItem.Tag = Temp_FilePath Then
-                TabControl.TabPages.Remove(Temp_oListViewItem)
-                Temp_oListViewItem.Dispose() ' with the task form it holds
+        For Each Temp_TabPage In TabControl.TabPages
+            If Temp_TabPage.Tag = Temp_FilePath Then
+                TabControl.TabPages.Remove(Temp_TabPage)
+                Temp_TabPage.Dispose() ' with the task form it holds
             End If
         Next
         Dim tp As New TabPage(Temp_Text)
@@ -237,7 +237,6 @@ Public Class FrmSetup
 
         Dim I = Lv_List.SelectedItems(0).Index
         Dim Temp_FilePath As String = Lv_List.Items(I).Tag
-        Dim Temp_Text As String = Lv_List.Items(I).Text
         If Lv_List.Items(I).ImageIndex = 0 Then Exit Sub
         Lv_List.Items(I).ImageIndex = 0 '图片改变
         Call EditTaskState(Temp_FilePath, "0")
@@ -250,9 +249,9 @@ Public Class FrmSetup
 
             If TabControl.SelectedTab.Text = "更新日志" Then Exit Sub
 
-            Dim Temp_TabPages As TabPage = TabControl.SelectedTab
+            Dim Temp_TabPage As TabPage = TabControl.SelectedTab
 
-            If TaskHash.Item(Temp_TabPages.Tag) = Temp_TabPages.Text Then
+            If TaskHash.Item(Temp_TabPage.Tag) = Temp_TabPage.Text Then
                 MessageBox.Show("此任务在运行，请先停止，再关闭。", "提示", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
@@ -268,10 +267,10 @@ Public Class FrmSetup
     Private Sub ListView_Task_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Lv_List.MouseClick
         On Error Resume Next
         If Lv_List.SelectedItems.Count = 0 Then Exit Sub
-        Dim Temp_oListViewItem As TabPage
-        For Each Temp_oListViewItem In TabControl.TabPages
-            If Temp_oListViewItem.Tag = Lv_List.SelectedItems(0).Tag Then
-                TabControl.SelectTab(Temp_oListViewItem)
+        Dim Temp_TabPage As TabPage
+        For Each Temp_TabPage In TabControl.TabPages
+            If Temp_TabPage.Tag = Lv_List.SelectedItems(0).Tag Then
+                TabControl.SelectTab(Temp_TabPage)
             End If
         Next
     End Sub
@@ -282,17 +281,15 @@ Public Class FrmSetup
         If MessageBox.Show("删除任务的同时会把保存的历史数据一同删除,是否继续?", "警告!", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) <> Windows.Forms.DialogResult.OK Then Exit Sub
         For I As Integer = Lv_List.Items.Count - 1 To 0 Step -1
             If Lv_List.Items(I).Selected = True And Lv_List.Items(I).ImageIndex <> 1 Then
-                Dim m As Integer = I
-                Dim Temp_Text As String = Lv_List.Items(m).Text
-                Dim Temp_Tag As String = Lv_List.Items(m).Tag
+                Dim Temp_Tag As String = Lv_List.Items(I).Tag
                 Kill(Temp_Tag)
-                Kill(Lv_List.Items(m).SubItems(7).Text)
+                Kill(Lv_List.Items(I).SubItems(7).Text)
                 TaskHash.Remove(Temp_Tag)
-                Lv_List.Items(m).Remove()
-                Dim Temp_oListViewItem As TabPage
-                For Each Temp_oListViewItem In TabControl.TabPages
-                    If Temp_oListViewItem.Tag = Temp_Tag Then
-                        TabControl.TabPages.Remove(Temp_oListViewItem)
+                Lv_List.Items(I).Remove()
+                Dim Temp_TabPage As TabPage
+                For Each Temp_TabPage In TabControl.TabPages
+                    If Temp_TabPage.Tag = Temp_Tag Then
+                        TabControl.TabPages.Remove(Temp_TabPage)
                     End If
                 Next
             End If
@@ -548,9 +545,7 @@ Public Class FrmSetup
 
         For I As Short = 0 To Lv_List.Items.Count - 1
             If Lv_List.Items(I).Selected = True And Lv_List.Items(I).ImageIndex <> 1 Then
-                Dim m As Integer = I
-                Dim Temp_Tag As String = Lv_List.Items(m).Tag
-                Dim Temp_Text As String = Lv_List.Items(m).Text
+                Dim Temp_Tag As String = Lv_List.Items(I).Tag
                 Dim xmlDoc As New XmlDocument()
                 xmlDoc.Load(Temp_Tag) '加载XML 
                 xmlDoc("Task")("TaskState").InnerText = 0
@@ -848,12 +843,9 @@ Public Class FrmSetup
 
     Private Sub 修改任务为完成状态ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 修改任务为完成状态ToolStripMenuItem.Click
         If Lv_List.SelectedItems.Count = 0 Then Exit Sub
-        Dim I As Integer = 0
-        Dim tmp_TaskFilePath As String = ""
-        Dim tmp_TaskName As String = ""
-        I = Lv_List.SelectedItems(0).Index
-        tmp_TaskFilePath = Lv_List.Items(I).Tag
-        tmp_TaskName = Lv_List.Items(I).Text
+        Dim I As Integer = Lv_List.SelectedItems(0).Index
+        Dim tmp_TaskFilePath As String = Lv_List.Items(I).Tag
+        Dim tmp_TaskName As String = Lv_List.Items(I).Text
         If CStr(TaskHash.Item(tmp_TaskFilePath)) = tmp_TaskName Then
             MessageBox.Show("该任务正在运行中，不能手动修改任务状态。", "提示", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub

@@ -6,14 +6,14 @@ Imports System.IO
 ''' script, checks the match count, and hands the task to FrmTaskAdd, FrmBar or FrmBars.
 ''' </summary>
 Public Class FrmTask
-    Dim Pdatatable As New DataTable   '表table
-    Dim Cdatatable As New DataTable
+    Dim Pdatatable As DataTable   '表table
+    Dim Cdatatable As DataTable
 
     Dim Pdataview As New DataView   '视图view
     Dim Cdataview As New DataView
     '定义两个DataTable
-    Dim BigTb As New DataTable
-    Dim SmallTb As New DataTable
+    Dim BigTb As DataTable
+    Dim SmallTb As DataTable
     '定义两个DataView
     Dim BigDv As New DataView
     Dim SmallDv As New DataView
@@ -129,7 +129,7 @@ Public Class FrmTask
         Dim strProvince As String
         Dim strCity As String
         Dim strBisType As String
-        Dim intEmployee As String
+        Dim strEmployee As String
         Dim strFactorySize As String
         Button1.Enabled = False
         Dim ChangeUrl As New SumGetCls
@@ -170,19 +170,19 @@ Public Class FrmTask
 
         ' Some ranges send several codes: 5人-50人 sends employeesCount=2,3.
         If employeesCount.Text = "5人以下" Then
-            intEmployee = "1"
+            strEmployee = "1"
         ElseIf employeesCount.Text = "5人-50人" Then
-            intEmployee = "2,3"
+            strEmployee = "2,3"
         ElseIf employeesCount.Text = "51人-100人" Then
-            intEmployee = "4"
+            strEmployee = "4"
         ElseIf employeesCount.Text = "101人-500人" Then
-            intEmployee = "8,5,9"
+            strEmployee = "8,5,9"
         ElseIf employeesCount.Text = "501人-1000人" Then
-            intEmployee = "6"
+            strEmployee = "6"
         ElseIf employeesCount.Text = "1000人以上" Then
-            intEmployee = "7"
+            strEmployee = "7"
         Else
-            intEmployee = ""
+            strEmployee = ""
         End If
         '厂房面积=100平米以下.VALUE=1&101-200平米.VALUE=2&
         '201-500平米.VALUE=3&501-1000平米.VALUE=4&1000-5000平米.VALUE=5&
@@ -225,8 +225,8 @@ Public Class FrmTask
         If strBisType <> "" Then
             SoUrl = SoUrl & "&bizType=" & strBisType
         End If
-        If intEmployee <> "" Then
-            SoUrl = SoUrl & "&employeesCount=" & intEmployee
+        If strEmployee <> "" Then
+            SoUrl = SoUrl & "&employeesCount=" & strEmployee
         End If
         If strFactorySize <> "" Then
             SoUrl = SoUrl & "&factorySize=" & strFactorySize
@@ -274,19 +274,14 @@ Public Class FrmTask
             AllPages = AllPages.Replace("}", "").Trim
 
 
-            Dim SoUrl1 As String
-
-            SoUrl1 = ""
-            SoUrl1 = SoUrl
-
             ' A zero or non-numeric count is treated as an empty or blocked search. The browser
             ' form opens at the search URL so the user can pass verification, and this form closes
             ' without creating a task.
             If allnum = 0 Or ChangeUrl.IsNumber(allnum) = False Then
-                MessageBox.Show("按您输入的关键词及选择项搜索不到会员数据，可能是选择的参数太多搜索不到数据，或是被阿里限制，请重新输入选择！" & vbCrLf & "AllNum: " & allnum & vbCrLf & "AllPages" & AllPages & vbCrLf & "SoUrl" & SoUrl1, "提示")
+                MessageBox.Show("按您输入的关键词及选择项搜索不到会员数据，可能是选择的参数太多搜索不到数据，或是被阿里限制，请重新输入选择！" & vbCrLf & "AllNum: " & allnum & vbCrLf & "AllPages" & AllPages & vbCrLf & "SoUrl" & SoUrl, "提示")
                 FrmIE.Text = "请重新登录，或是按【浏览】后，刷新网页，拉动滑条通过验证，再按右上角的【确定退出】，重新开始采集。"
                 FrmIE.IfshowTrue = False
-                FrmIE.txtUrl.Text = SoUrl1
+                FrmIE.txtUrl.Text = SoUrl
                 FrmIE.Show()
                 FrmIE.Owner = FrmSetup
                 Me.Close()
@@ -296,8 +291,8 @@ Public Class FrmTask
                 FrmTaskAdd.ItemTitle.Text = keywords.Text
                 FrmTaskAdd.AllNum.Text = allnum
                 ' The format is time；URL；pages；count, joined with full-width semicolons.
-                FrmTaskAdd.ItemContext.Text = Now() & "；" & SoUrl1 & "；" & AllPages & "；" & allnum
-                FrmTaskAdd.SoUrl.Text = SoUrl1
+                FrmTaskAdd.ItemContext.Text = Now() & "；" & SoUrl & "；" & AllPages & "；" & allnum
+                FrmTaskAdd.SoUrl.Text = SoUrl
                 FrmTaskAdd.SearchType = "Co"
                 FrmTaskAdd.Show()
                 Me.Close()
@@ -414,9 +409,9 @@ Public Class FrmTask
         StrHtml = Split(html, "<table height=""32"" border=""0"" cellpadding=""0"" cellspacing=""0"">")
         Dim I, J As Integer
         For I = 1 To UBound(StrHtml)
-            Dim UrlList1, UrlList11 As String
-            UrlList1 = gethtml.GetContent(StrHtml(I), "<tr>", "</tr>", 0)
-            UrlList11 = gethtml.DELSpace(gethtml.DELHtml(UrlList1))
+            Dim BigTitleRow, BigTitle As String
+            BigTitleRow = gethtml.GetContent(StrHtml(I), "<tr>", "</tr>", 0)
+            BigTitle = gethtml.DELSpace(gethtml.DELHtml(BigTitleRow))
 
             Dim StrHtml2() As String
             StrHtml2 = Split(StrHtml(I), "width=""33%"">", -1)
@@ -432,7 +427,7 @@ Public Class FrmTask
                     Urls = gethtml.GetContent(StrHtml2(J), "<A href=""", """>", 0)
                 End If
                 Dim list1 As ListViewItem
-                list1 = ListView1.Items.Add(UrlList11)
+                list1 = ListView1.Items.Add(BigTitle)
                 list1.SubItems.Add(Titles)
                 list1.SubItems.Add(Urls)
             Next
@@ -504,7 +499,7 @@ Public Class FrmTask
         Txturl.Text = SmallDv.Item(0).Row(2).ToString
     End Sub
 
-    Private Sub Button6_Clickdd(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Try
             ' The page script must return 1 from CanSearch, or the method returns silently. The
             ' flags below are converted from the script's string results, and a failed conversion
@@ -528,8 +523,8 @@ Public Class FrmTask
                 MessageBox.Show("拆分市，县 二者只能选择其中一个", "提示", MessageBoxButtons.OK, MessageBoxIcon.Stop, MessageBoxDefaultButton.Button1)
                 Exit Sub
             End If
-            Dim StrTrue As String
-            StrTrue = WebBrowser1.Document.InvokeScript("MakeMSearchUrl", New Object() {"form"})
+            Dim StrUrl As String
+            StrUrl = WebBrowser1.Document.InvokeScript("MakeMSearchUrl", New Object() {"form"})
 
             Dim StrTemp As String
             StrTemp = WebBrowser1.Document.InvokeScript("MakeMSearchName", New Object() {"form"}).ToString
@@ -551,15 +546,15 @@ Public Class FrmTask
 
             ' The page script puts the raw keyword into the URL, and every occurrence of that text
             ' is swapped for its encoded form.
-            StrTrue = StrTrue.Replace(strKeyWords, str2)
+            StrUrl = StrUrl.Replace(strKeyWords, str2)
             If checkSplitJYMS2 = True Then
                 ' Replace starts at position 1, so every "&employeesCount=&" collapses to "&" when
                 ' the JYMS2 split is on.
-                StrTrue = Replace(StrTrue, "&employeesCount=&", "&", 1)
+                StrUrl = Replace(StrUrl, "&employeesCount=&", "&", 1)
             End If
-            TextBox1.Text = "StrTemp :" & vbCrLf & StrTemp & vbCrLf & "GetUrl：" & vbCrLf & StrTrue & "GetIFGetGSJS：" & vbCrLf & IfGetGSST
+            TextBox1.Text = "StrTemp :" & vbCrLf & StrTemp & vbCrLf & "GetUrl：" & vbCrLf & StrUrl & "GetIFGetGSJS：" & vbCrLf & IfGetGSST
             FrmBars.T_MakeMSearchName = StrTemp
-            FrmBars.T_MakeMSearchUrl = StrTrue
+            FrmBars.T_MakeMSearchUrl = StrUrl
             FrmBars.GetIFGetGSJS1 = IfGetGSST
             FrmBars.Show()
             FrmBars.Owner = FrmSetup

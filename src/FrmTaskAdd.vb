@@ -12,7 +12,7 @@ Public Class FrmTaskAdd
         End If
         Dim TaskPath, DatabasePath As String
         ' The task name goes straight into both file names. A name that is not a valid file name
-        ' makes the writer throw, and the catch below reports it.
+        ' makes the template copy below throw, and the catch reports it.
         TaskPath = Application.StartupPath + "\Task\" + ItemTitle.Text + ".xml"
         DatabasePath = Application.StartupPath + "\Data\" + ItemTitle.Text + ".mdb"
         If Dir(TaskPath) <> "" Then

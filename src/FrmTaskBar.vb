@@ -94,7 +94,7 @@ Public Class FrmTaskBar
             Dim ClientsNumber As String = MakeClientNumber()
             Dim xmlfile As String = Application.StartupPath & "\Task\" & ClientsNumber & ".xml"
             Dim TaskDb As String = Application.StartupPath & "\Data\" & ClientsNumber & ".mdb"
-            Dim AutoRun As String
+            Dim IfGetCompany As String
             If Dir(xmlfile) <> "" Then
                 If MessageBox.Show("此任务已存在,确定将覆盖原任务!", "警告", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) <> Windows.Forms.DialogResult.OK Then Exit Sub
                 Try
@@ -119,62 +119,62 @@ Public Class FrmTaskBar
             ' The new task database is a copy of Mode.dll. It is copied first, so a failed copy
             ' leaves no task file or list entry behind.
             FileCopy(Application.StartupPath & "\Mode.dll", TaskDb)
-            Dim XmlDoc As New Xml.XmlTextWriter(xmlfile, Nothing)
-            XmlDoc.Formatting = Xml.Formatting.Indented
+            Dim writer As New Xml.XmlTextWriter(xmlfile, Nothing)
+            writer.Formatting = Xml.Formatting.Indented
             '开始创建文档
-            XmlDoc.WriteStartDocument()
-            XmlDoc.WriteComment("阿里巴巴会员信息采集软件任务属性,下载地址：Http://www.software-download.example")
+            writer.WriteStartDocument()
+            writer.WriteComment("阿里巴巴会员信息采集软件任务属性,下载地址：Http://www.software-download.example")
 
             '创建根节点
-            XmlDoc.WriteStartElement("Task")
-            XmlDoc.WriteAttributeString("Version", "10.0")
+            writer.WriteStartElement("Task")
+            writer.WriteAttributeString("Version", "10.0")
 
             '创建子节点
             '任务名称
-            XmlDoc.WriteElementString("TaskName", TaskTitle2)
+            writer.WriteElementString("TaskName", TaskTitle2)
             '总数
-            XmlDoc.WriteElementString("AllNum", T_Infos)
+            writer.WriteElementString("AllNum", T_Infos)
             '已采集
-            XmlDoc.WriteElementString("FinishNum", "0")
+            writer.WriteElementString("FinishNum", "0")
             '百份比
-            XmlDoc.WriteElementString("Plan", "0")
+            writer.WriteElementString("Plan", "0")
             '已经过时间
-            XmlDoc.WriteElementString("LossTime", "00:00:00")
+            writer.WriteElementString("LossTime", "00:00:00")
             '原地址
-            XmlDoc.WriteElementString("SoUrl", SoURL1)
-            '保存文件名
-            XmlDoc.WriteElementString("ItemContext", TaskTitle2)
+            writer.WriteElementString("SoUrl", SoURL1)
+            '备注
+            writer.WriteElementString("ItemContext", TaskTitle2)
 
 
             '是否获取公司信息
-            XmlDoc.WriteElementString("IfGetCompanyInfo", "True")
+            writer.WriteElementString("IfGetCompanyInfo", "True")
 
             '任务状态
-            XmlDoc.WriteElementString("TaskState", "0")
+            writer.WriteElementString("TaskState", "0")
             '已采集页数
-            XmlDoc.WriteElementString("PageNum", "0")
+            writer.WriteElementString("PageNum", "0")
 
             '已采集信息数
-            XmlDoc.WriteElementString("InfoNum", "0")
+            writer.WriteElementString("InfoNum", "0")
             '获取耗时
-            XmlDoc.WriteElementString("GetTime", "0")
+            writer.WriteElementString("GetTime", "0")
             '通过Email验证
-            XmlDoc.WriteElementString("GetEmail", "0")
+            writer.WriteElementString("GetEmail", "0")
 
             '数据库地址
-            XmlDoc.WriteElementString("DbPath", TaskDb)
+            writer.WriteElementString("DbPath", TaskDb)
 
-            XmlDoc.WriteEndElement()
+            writer.WriteEndElement()
             '结束创建文档
-            XmlDoc.WriteEndDocument()
-            XmlDoc.Flush()
-            XmlDoc.Close()
-            AutoRun = "是"
+            writer.WriteEndDocument()
+            writer.Flush()
+            writer.Close()
+            IfGetCompany = "是"
             '添加到任务管理列表
             Dim lvt As ListViewItem = FrmSetup.Lv_List.Items.Add(TaskTitle2, 0)
-            ' Column order is count, 0, 0, time, auto-run, title, database path. Code elsewhere
+            ' Column order is count, 0, 0, time, company info (是/否), title, database path. Code elsewhere
             ' reads the path back as index 7, so keep this order.
-            lvt.SubItems.AddRange(New String() {T_Infos, 0, 0, "00:00:00", AutoRun, TaskTitle2, TaskDb})
+            lvt.SubItems.AddRange(New String() {T_Infos, 0, 0, "00:00:00", IfGetCompany, TaskTitle2, TaskDb})
             lvt.SubItems.Add(SoURL1)
             lvt.SubItems.Add("True")
             lvt.Tag = xmlfile
@@ -276,17 +276,13 @@ Public Class FrmTaskBar
 
     End Sub
     Private Sub Search()
-        Dim gmessage2 As String
-        '把T_MakeMSearchUrl,分解到gmessage2
-        gmessage2 = T_MakeMSearchUrl
         ' Entry 0 is never read, because the loop below starts at 1, so the list is expected to
         ' begin with ";". For example, ";u1;u2" gives UBound 2 and builds tasks from u1 and u2.
-        Dim urllist(), str2 As String
-        urllist = Split(gmessage2, ";")
-        str2 = T_MakeMSearchName
+        Dim urllist() As String
+        urllist = Split(T_MakeMSearchUrl, ";")
 
         Dim namelist() As String
-        namelist = Split(str2, ";")
+        namelist = Split(T_MakeMSearchName, ";")
         Dim SearchPages As Integer
         '查询列表页
         SearchPages = UBound(urllist)
@@ -306,11 +302,10 @@ Public Class FrmTaskBar
     Private Sub gettaskinfo(ByVal URLstr As String, ByVal str2 As String)
         If SearchTrue = False Then Exit Sub
         Dim GetStr As String
-        Dim str As New SumGetCls
-        GetStr = str.ChangeURL_gb2312_utf8(URLstr, Charset)
+        Dim MySumGet As New SumGetCls
+        GetStr = MySumGet.ChangeURL_gb2312_utf8(URLstr, Charset)
         AddItem("显示", str2 & ".开始获取数据....")
-        Dim GetCodes As String = ""
-        GetCodes = str.GetPageCode(GetStr, Charset, 120000, False, "", 0, "", "", "", Nothing)
+        Dim GetCodes As String = MySumGet.GetPageCode(GetStr, Charset, 120000, False, "", 0, "", "", "", Nothing)
         If GetCodes = "" Then
             AddItem("出错", "◇=========================" & vbCrLf & "出错函数：" & "gettaskinfo" & vbCrLf & "时间：" & Now & vbCrLf & "网站名称：" & T_SiteName & vbCrLf & "访问网页：" & GetStr & vbCrLf & "出错原因：" & "无法访问网页！" & vbCrLf & "=========================")
             AddItem("显示", "无法访问网页" & GetStr)
@@ -323,14 +318,14 @@ Public Class FrmTaskBar
                 T_Infos = ""
             Else
                 '非正则表达式
-                T_Infos = str.GetContent(GetCodes, InfoCountCodeL, InfoCountCodeR, 0)
+                T_Infos = MySumGet.GetContent(GetCodes, InfoCountCodeL, InfoCountCodeR, 0)
             End If
         End If
         ' Tags and spaces are stripped first, so markup such as bold around the count still passes
         ' IsNumber.
-        T_Infos = str.DELSpace(str.DELHtml(T_Infos))
+        T_Infos = MySumGet.DELSpace(MySumGet.DELHtml(T_Infos))
         '数据信息总数判断
-        If str.IsNumber(T_Infos) = False Then
+        If MySumGet.IsNumber(T_Infos) = False Then
             AddItem("出错", "◇=========================" & vbCrLf & "时间：" & Now & vbCrLf & "网站名称：" & T_SiteName & vbCrLf & "访问网页：" & GetStr & vbCrLf & "出错原因：" & "获取不到任务数据总量！" & "[" & T_Infos & "]" & vbCrLf & "=========================")
             AddItem("显示", "获取不到任务数据总量！")
             Exit Sub
@@ -343,15 +338,15 @@ Public Class FrmTaskBar
                 T_Pages = ""
             Else
                 '非正则表达式
-                T_Pages = str.GetContent(GetCodes, GetPageCountCodeL, GetPageCountCodeR, 0)
+                T_Pages = MySumGet.GetContent(GetCodes, GetPageCountCodeL, GetPageCountCodeR, 0)
 
             End If
         Else
             '通过数据总数计算,必须大于0，不然出错
             T_Pages = Math.Ceiling(T_Infos / MaxOnePageInfo)
         End If
-        T_Pages = str.DELSpace(str.DELHtml(T_Pages))
-        If str.IsNumber(T_Pages) = True Then
+        T_Pages = MySumGet.DELSpace(MySumGet.DELHtml(T_Pages))
+        If MySumGet.IsNumber(T_Pages) = True Then
             ' A MaxPages of 0 means the page count is not capped.
             If CInt(T_Pages) > MaxPages And MaxPages <> 0 Then
                 T_Pages = MaxPages
@@ -362,12 +357,11 @@ Public Class FrmTaskBar
             Exit Sub
         End If
         Dim SoURL As String
-        Dim RegStr As String = ""
         ' Finds the "next page" link that points to page 2 and keeps only its href. The template
         ' depends on this exact markup, so if the markup changes the result is empty and the error
         ' branch below runs.
-        RegStr = str.GetRegValue(GetCodes, "<a href=""[^""]*"" target=""_self"" class=""page-next"" trace=""pageNode"" beginPage=""2"" rel=""nofollow"">下一页</a>")
-        RegStr = str.GetContent(RegStr, "<a href=""", """", 0)
+        Dim RegStr As String = MySumGet.GetRegValue(GetCodes, "<a href=""[^""]*"" target=""_self"" class=""page-next"" trace=""pageNode"" beginPage=""2"" rel=""nofollow"">下一页</a>")
+        RegStr = MySumGet.GetContent(RegStr, "<a href=""", """", 0)
         ' Turns the page-2 address into a template. For example, "...&beginPage=2" becomes
         ' "...&beginPage={page}".
         SoURL = Replace(RegStr, "beginPage=2", "beginPage={page}")
