@@ -128,8 +128,7 @@ Public Class FrmGetUserRegDate
         Dim myda As New OleDbDataAdapter(mySQL, myConn)
         Dim ds As New DataSet
         myda.Fill(ds, "DataList")
-        Dim dt As New DataTable
-        dt = ds.Tables("DataList")
+        Dim dt As DataTable = ds.Tables("DataList")
         Dim dv As New DataView
         dv.Table = dt
         Dim i As Integer
@@ -155,7 +154,7 @@ Public Class FrmGetUserRegDate
             ' the pause.
             PageCode = tgcls.GetHtmlCode(Cominfourl, "gb2312", aspcookies, Cominfourl).Trim
             OpenWebNum += 1
-            If PageCode = "" Then PageCode = tgcls.GetPageCode(Cominfourl, "gb2312", "120000", False, "", 0, "", "", "", aspcookies)
+            If PageCode = "" Then PageCode = tgcls.GetPageCode(Cominfourl, "gb2312", 120000, False, "", 0, "", "", "", aspcookies)
 
             If IfTrySoft Then AddItem("状态", "==源码开始==" & vbCrLf & PageCode & vbCrLf & "==源码结束==", "", "")
 
@@ -233,7 +232,7 @@ Public Class FrmGetUserRegDate
         OpenWebNum += 1
         If JianGeTime > 0 And OpenWebNum >= GetNum Then
             AddItem("状态", "打开网页达到 " & GetNum & " 个,暂停 " & JianGeTime & " 秒后继续采集", "", "")
-            System.Threading.Thread.Sleep(CInt(JianGeTime) * 1000)
+            System.Threading.Thread.Sleep(JianGeTime * 1000)
             OpenWebNum = 0
         End If
     End Sub

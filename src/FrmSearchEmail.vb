@@ -180,8 +180,7 @@ Public Class FrmSearchEmail
             Dim adp As New OleDbDataAdapter(sql, oleDbconAll)
             Dim ds As New DataSet()
             adp.Fill(ds, "DataList")
-            Dim dtAll As New DataTable
-            dtAll = ds.Tables("DataList")
+            Dim dtAll As DataTable = ds.Tables("DataList")
             Dim sdv As New DataView
             sdv.Table = dtAll
             Dim i As Integer
@@ -210,8 +209,8 @@ Public Class FrmSearchEmail
     Private Sub SearchSite(ByVal SiteUrl As String, ByVal CompanyName As String, ByVal id As String, ByVal LinkManStr As String) '搜索会员中的邮箱
         On Error Resume Next
         If Not Strue Then Exit Sub
-        Dim Url10 As New SumGetCls
-        Dim StrValue As String = Url10.DELSpace(SiteUrl).Trim
+        Dim SumGet As New SumGetCls
+        Dim StrValue As String = SumGet.DELSpace(SiteUrl).Trim
         Dim strArray() As String
         strArray = Split(StrValue, "http://")
         For iint As Short = 0 To UBound(strArray)
@@ -220,20 +219,20 @@ Public Class FrmSearchEmail
             If str1 <> "" And InStr(str1, "alibaba.com") = 0 And InStr(str1, "/athena/") = 0 And InStr(str1, "365e.com") = 0 And InStr(str1, ".mpg") = 0 And InStr(str1, "xx.com") = 0 Then
                 str1 = "http://" & str1
                 AddItem("TxtBar", "正在搜索:" + str1, "")
-                Dim StrHtml As String = Url10.GetPageCode(str1, "Default", 120000, False, "", 0, "", "", "", Nothing)
+                Dim StrHtml As String = SumGet.GetPageCode(str1, "Default", 120000, False, "", 0, "", "", "", Nothing)
                 ' A page carrying this stylesheet is treated as hosted by the platform and is not
                 ' scanned.
                 If InStr(StrHtml, "http://style.china.alibaba.com/css/danai/") = 0 Then '不能是阿里巴巴自建的网站
                     Dim StrEmail As String = ""
                     StrEmail = GetMail(StrHtml)
-                    Dim DomainName As String = Url10.GetRegValue(str1, "[\w-]*.(com.cn|com|net.cn|net|org.cn|org|gov.cn|gov|mobi|me|info|name|biz|cc|tv|asia|hk|网络|公司|中国|.cn)")
+                    Dim DomainName As String = SumGet.GetRegValue(str1, "[\w-]*.(com.cn|com|net.cn|net|org.cn|org|gov.cn|gov|mobi|me|info|name|biz|cc|tv|asia|hk|网络|公司|中国|.cn)")
                     If StrEmail <> "" Then '会员主页存在Email地址
                         SaveData(StrEmail, id, CompanyName)
                         AddItem("TxtBar", "继续下一个会员...", "")
                         Exit Sub
                     Else
                         '跟会员主页采集一批连接
-                        Dim hashGetHref As Hashtable = Url10.GetHref(StrHtml, str1, DomainName)
+                        Dim hashGetHref As Hashtable = SumGet.GetHref(StrHtml, str1, DomainName)
                         Dim MaxNum As Short = 0
 
                         For Each de As DictionaryEntry In hashGetHref '变量连接集合，获得Email
@@ -247,7 +246,7 @@ Public Class FrmSearchEmail
                                     MaxNum = 0
                                     Exit For
                                 End If
-                                Dim StrHtmlb As String = Url10.GetPageCode(str, "Default", 120000, False, "", 0, "", "", "", Nothing)
+                                Dim StrHtmlb As String = SumGet.GetPageCode(str, "Default", 120000, False, "", 0, "", "", "", Nothing)
                                 Dim StrEmailb As String = GetMail(StrHtmlb)
                                 If StrEmailb <> "" Then
                                     SaveData(StrEmailb, id, CompanyName)
@@ -285,8 +284,8 @@ Public Class FrmSearchEmail
         ' On an empty result this pauses, SearchGo1 pauses again, and then this method pauses a
         ' third time. At 2 seconds, a company that needs both searches waits 6 seconds.
         StrUrl1 = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & Uri.EscapeDataString(KeyWords) & "%20" & "邮箱:" & "&pn=0&ver=0&cl=3&uim=3&usm=0"
-        Dim Url10 As New SumGetCls
-        StrHtml1 = Url10.GetPageCode(StrUrl1, "Default", 120000, False, "", 0, "", "", "", Nothing)
+        Dim SumGet As New SumGetCls
+        StrHtml1 = SumGet.GetPageCode(StrUrl1, "Default", 120000, False, "", 0, "", "", "", Nothing)
         ' On the automated-request notice nothing is saved and there is no pause. The row keeps a
         ' NULL email and is picked up again on the next run.
         If InStr(StrHtml1, "您的查询看起来类似于来自计算机软件的自动请求") > 0 Then
@@ -312,9 +311,9 @@ Public Class FrmSearchEmail
         On Error Resume Next
         Dim StrHtml1, StrUrl1 As String
         StrUrl1 = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & LinkManStr & "%20" & "邮箱:" & "&pn=0&ver=0&cl=3&uim=3&usm=0"
-        Dim Url10 As New SumGetCls
+        Dim SumGet As New SumGetCls
         ' Without a contact name there is nothing to search for: the row is saved as "无" below.
-        If LinkManStr <> "" Then StrHtml1 = Url10.GetPageCode(StrUrl1, "Default", 120000, False, "", 0, "", "", "", Nothing)
+        If LinkManStr <> "" Then StrHtml1 = SumGet.GetPageCode(StrUrl1, "Default", 120000, False, "", 0, "", "", "", Nothing)
         If InStr(StrHtml1, "您的查询看起来类似于来自计算机软件的自动请求") > 0 Then
             Exit Sub
         End If
@@ -353,28 +352,27 @@ Public Class FrmSearchEmail
         Else
             email2 = "无"
         End If
-        Dim oleDbcommand2 As OleDbConnection
+        Dim oleDbConn2 As OleDbConnection
         Dim sqlString2 As String
-        Dim oleDbInsertCmd2 As OleDbCommand
-        oleDbcommand2 = New OleDbConnection(Strconn)
-        oleDbcommand2.Open()
+        Dim oleDbUpdateCmd2 As OleDbCommand
+        oleDbConn2 = New OleDbConnection(Strconn)
+        oleDbConn2.Open()
         ' OleDb parameters are positional. The AddWithValue calls must follow the order of the ?
         ' marks, and their names are ignored.
         sqlString2 = "update [DataList] set email=? where id =?"
-        oleDbInsertCmd2 = New OleDbCommand(sqlString2, oleDbcommand2)
-        oleDbInsertCmd2.Parameters.AddWithValue("@email", email2)
-        oleDbInsertCmd2.Parameters.AddWithValue("@id", CLng(ID))
-        oleDbInsertCmd2.ExecuteNonQuery()
-        oleDbInsertCmd2.Dispose()
+        oleDbUpdateCmd2 = New OleDbCommand(sqlString2, oleDbConn2)
+        oleDbUpdateCmd2.Parameters.AddWithValue("@email", email2)
+        oleDbUpdateCmd2.Parameters.AddWithValue("@id", CLng(ID))
+        oleDbUpdateCmd2.ExecuteNonQuery()
+        oleDbUpdateCmd2.Dispose()
         sqlString2 = Nothing
-        oleDbcommand2.Close()
-        oleDbcommand2.Dispose()
+        oleDbConn2.Close()
+        oleDbConn2.Dispose()
     End Sub
     Private Function GetRegexString(ByVal HtmlCode As String, ByVal RegexString As String) As String '获取HTML中的所有字符
         Dim str As String = ""
         Try
-            Dim regex2 As String = RegexString
-            For Each match2 As Match In Regex.Matches(HtmlCode, regex2)
+            For Each match2 As Match In Regex.Matches(HtmlCode, RegexString)
                 Dim ke As String = match2.Value
                 If InStr(compart & str, compart & ke & compart) = 0 Then str = str & match2.Value & compart
             Next match2
@@ -395,7 +393,6 @@ Public Class FrmSearchEmail
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Stop acts only while a row is selected.
         If ListView1.SelectedItems.Count <> 0 Then
-            Dim ListID As Integer = ListView1.SelectedItems(0).Index
             ListView1.Items(LvIDInt).ImageIndex = 0
             Strue = False
             Button2.Enabled = True
@@ -411,8 +408,7 @@ Public Class FrmSearchEmail
         ' can be captured with it. This range (CJK ideographs) strips them out again.
         Dim regexstr As String = "[\u4e00-\u9fa5]"
         Try
-            Dim _reg As String = regexstr
-            For Each match2 As Match In Regex.Matches(HtmlCode, _reg)
+            For Each match2 As Match In Regex.Matches(HtmlCode, regexstr)
                 StrValue = Replace(StrValue, match2.Value, "")
             Next match2
         Catch ex1 As Exception

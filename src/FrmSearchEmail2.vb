@@ -77,7 +77,7 @@ Public Class FrmSearchEmail2
         Worker.EConame = Row("CompanyName").ToString
         Worker.EURL = Row("SiteUrl").ToString.Trim
         Worker.compart = TextBox2.Text
-        Worker.IFSaveOne = CheckBox1.Checked
+        Worker.IfSaveAll = CheckBox1.Checked
         Worker.SleepInt = NumericUpDown1.Value
         Worker.MaxInt = NumericUpDown2.Value
         Worker.IfSearchBaidu = CheckBox2.Checked

@@ -18,7 +18,7 @@ Public Class SearchEmail
     ''' <summary>
     ''' True saves every new address joined by compart; False saves only the first.
     ''' </summary>
-    Public IFSaveOne As Boolean = True
+    Public IfSaveAll As Boolean = True
     Dim Td As Thread
     Dim StopSearchTrue As Boolean = False
     Dim n As Integer
@@ -108,7 +108,7 @@ Public Class SearchEmail
                     Dim s As String = "http://" & Gstr
                     AddItem("状态", CompanyNameStr & ",采集网址:", s, "")
                     AddItem("状态", CompanyNameStr & ":" & s, "", "")
-                    Dim lh As String = cls.GetDomainName(s)
+                    Dim DomainStr As String = cls.GetDomainName(s)
                     ' The first fetch assumes gb2312. A page declaring utf-8 is fetched again as
                     ' utf8.
                     Getcodes = cls.GetPageCode(s, "gb2312", HttpTimeout, False, "", 0, "", "", "", Nothing)
@@ -127,7 +127,6 @@ Public Class SearchEmail
                         If InStr(Getcodes.ToLower, "charset=utf-8") > 0 Then
                             Getcodes = cls.GetPageCode(s, "utf8", HttpTimeout, False, "", 0, "", "", "", Nothing)
                         End If
-                        str = ""
                         str = cls.GetEmail(Getcodes)
                         ' The first page yielding an address not yet saved for any member ends the
                         ' whole search, skipping the search-engine fallback.
@@ -138,7 +137,7 @@ Public Class SearchEmail
                             Dim h As Hashtable
                             ' Hashtable order is unspecified, so which links fall under the MaxInt
                             ' cap is not predictable.
-                            h = cls.GetHrefA(Getcodes, s, lh)
+                            h = cls.GetHrefA(Getcodes, s, DomainStr)
                             Dim NumInt As Integer = 0
                             For Each de As DictionaryEntry In h
                                 Dim u As String = de.Key
@@ -153,8 +152,7 @@ Public Class SearchEmail
                                     End If
                                     AddItem("状态", CompanyNameStr & " " & u, "", "")
                                     Dim Getcode As String = cls.GetPageCode(u, "", HttpTimeout, False, "", 0, "", "", "", Nothing)
-                                    Dim str2 As String = ""
-                                    str2 = cls.GetEmail(Getcode)
+                                    Dim str2 As String = cls.GetEmail(Getcode)
                                     If HasNewEmail(str2) Then
                                         SaveEmailToData(str2, ID, CompanyNameStr)
                                         Exit Sub
@@ -226,8 +224,7 @@ Public Class SearchEmail
         Else
             co = ""
         End If
-        Dim str As String = ""
-        str = BaiduEmail(co)
+        Dim str As String = BaiduEmail(co)
         If str = "" Then
             If IFSearchLinkMan Then
                 UrlStr = "http://www.baidu.com/s?lm=0&si=&rn=50&ie=gb2312&ct=0&wd=" & Uri.EscapeDataString(CompanyNameStr) & "%20mailto%20""@""&pn=0&ver=0&cl=3&uim=3&usm=0"
@@ -267,7 +264,7 @@ Public Class SearchEmail
                     End If
                 End If
             Next
-            If IFSaveOne = False Then
+            If IfSaveAll = False Then
                 ' Eaa(0) is the first new address.
                 Dim Eaa() As String = Split(EAll, compart)
                 Dim Eoneaddress As String = Eaa(0)

@@ -62,15 +62,15 @@ Public Class SumGetCls
     ''' Fetches the page through MSXML. The request is synchronous (async False), so send returns
     ''' only after the response is complete.
     ''' </summary>
-    Function GetHtmlCode(ByVal Url As String, Optional ByVal EncodingStr As String = "Default", Optional ByVal cookietest As String = "", Optional ByVal RefererUrl As String = "") As String
+    Function GetHtmlCode(ByVal Url As String, Optional ByVal EncodingStr As String = "Default", Optional ByVal Cookie As String = "", Optional ByVal RefererUrl As String = "") As String
         On Error Resume Next
         Dim TempStr As String = ""
         Dim MyHttp As MSXML2.XMLHTTP60
         MyHttp = New MSXML2.XMLHTTP60
         MyHttp.open("GET", Url, False)
-        If cookietest <> "" Then
-            MyHttp.setRequestHeader("Cookie", cookietest)
-            MyHttp.setRequestHeader("Cookie", cookietest)
+        If Cookie <> "" Then
+            MyHttp.setRequestHeader("Cookie", Cookie)
+            MyHttp.setRequestHeader("Cookie", Cookie)
         End If
         If RefererUrl <> "" Then
             MyHttp.setRequestHeader("Referer", RefererUrl)
@@ -93,7 +93,7 @@ Public Class SumGetCls
                     ' The body is first decoded as GB2312. If it declares "charset=utf-8"
                     ' (case-sensitive), the page is requested a second time and decoded as UTF-8.
                     If InStr(TempStr, "charset=utf-8") > 0 Then
-                        TempStr = GetHtmlCode(Url, "utf8", cookietest, RefererUrl)
+                        TempStr = GetHtmlCode(Url, "utf8", Cookie, RefererUrl)
                     End If
             End Select
         End If
@@ -118,7 +118,7 @@ Public Class SumGetCls
             ' 2 gives the text after the first start, 3 gives the text from the first start on, 4
             ' and 6 give the text up to and including the last or first start, 5 and 8 give the
             ' text before the last or first start, 7 gives the text from the last start on, and 9
-            ' gives the text after the last occurrence of last.
+            ' gives the text after the first character of the last occurrence of last ("/b>c").
             Select Case n
                 Case 0
                     GetContent = Microsoft.VisualBasic.Right(tempstr, Len(tempstr) - InStr(LCase(tempstr), LCase(start)) - Len(start) + 1)
@@ -194,12 +194,11 @@ Public Class SumGetCls
     '''匹配正则表达式
     Function GetRegexString(ByVal HtmlCode As String, ByVal RegexString As String) As String
         Dim ReturnString As String = ""
-        Dim s As String = RegexString
         Dim m As Match
         Try
             ' Every match is followed by CRLF. If the pattern is invalid, the exception is caught
             ' and "" is returned.
-            For Each m In System.Text.RegularExpressions.Regex.Matches(HtmlCode, s)
+            For Each m In System.Text.RegularExpressions.Regex.Matches(HtmlCode, RegexString)
                 ReturnString = ReturnString & m.Value & vbCrLf
             Next
         Catch ex As Exception
@@ -214,9 +213,9 @@ Public Class SumGetCls
         On Error Resume Next
         ' Scripts go first so their bodies are removed and not only their tags.
         HtmlCode = DelScript(HtmlCode)
-        Dim start, last As String
+        Dim start, last As Integer
         start = InStr(HtmlCode, "<")
-        last = InStr(CInt(start) + 1, HtmlCode, ">")
+        last = InStr(start + 1, HtmlCode, ">")
         Dim str As String
         ' Each pass deletes the first "<...>" span, up to the first ">" after its "<", and every
         ' identical copy of it. A ">" before the first "<" is text and stays: "a > b <i>c</i>"
@@ -225,7 +224,7 @@ Public Class SumGetCls
             str = Mid(HtmlCode, start, last - start + 1)
             HtmlCode = Replace(HtmlCode, str, "")
             start = InStr(HtmlCode, "<")
-            last = InStr(CInt(start) + 1, HtmlCode, ">")
+            last = InStr(start + 1, HtmlCode, ">")
         Loop
         DELHtml = HtmlCode
     End Function
@@ -258,7 +257,7 @@ Public Class SumGetCls
             tempstr = Replace(tempstr, "&nbsp;", "")
             ' "&nbsp;" and "&amp;" are dropped entirely, not turned into a space or "&".
             tempstr = Replace(tempstr, "&amp;", "")
-            ' Only runs of exactly three spaces go; Replace does not overlap, so four spaces leave
+            ' Each run of three spaces goes; Replace does not overlap, so four spaces leave
             ' one behind, and single or double spaces stay.
             tempstr = Replace(tempstr, "   ", "")
             Return tempstr
@@ -314,7 +313,7 @@ Public Class SumGetCls
             fs = New FileStream(filepath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             sr = New StreamReader(fs, System.Text.Encoding.Default)
             Dim msg As String
-            msg = sr.ReadToEnd().ToString()
+            msg = sr.ReadToEnd()
             sr.Close()
             fs.Close()
             Return msg
@@ -332,8 +331,7 @@ Public Class SumGetCls
         Dim returnhashtable As New Collections.Hashtable
         Dim regextr As String
         If HtmlCode <> "" Then
-            Dim tempHtml, baseurl, urlTemp As String
-            tempHtml = HtmlCode
+            Dim baseurl, urlTemp As String
             ' The base href is read from the lower-cased page, so baseurl is lower-case. When it
             ' is present, each link is resolved against it instead of the page address.
             baseurl = GetContent(HtmlCode.ToLower(), "<base href=""", """", 0)
@@ -342,74 +340,71 @@ Public Class SumGetCls
             End If
             urlTemp = ""
             regextr = "<[A|a]\s+[^>]*(h|H)(r|R)(e|E)(f|F)=['""]{0,1}(?<url>[^""'<>]*)['""]{0,1}(|\s+[^>]*)>"
-            For Each m As Match In System.Text.RegularExpressions.Regex.Matches(tempHtml, regextr)
-                Dim birturl As String
-                birturl = m.Value
-                Dim baseHerfTemp As String
-                baseHerfTemp = Replace(birturl, "Href", "href")
-                baseHerfTemp = Replace(baseHerfTemp, "HREF", "href")
-                Dim zctitleGroups As String
+            For Each m As Match In System.Text.RegularExpressions.Regex.Matches(HtmlCode, regextr)
+                Dim ATag As String
+                ATag = m.Value
+                Dim HrefStr As String
                 ' Tries a double-quoted value, then a single-quoted one, then the text up to ">"
                 ' and then the text up to a space.
-                zctitleGroups = GetContent(birturl, "href=""", """", 0)
-                If zctitleGroups = "" Then
-                    zctitleGroups = GetContent(birturl, "href='", "'", 0)
+                HrefStr = GetContent(ATag, "href=""", """", 0)
+                If HrefStr = "" Then
+                    HrefStr = GetContent(ATag, "href='", "'", 0)
                 End If
-                If zctitleGroups = "" Then
-                    zctitleGroups = GetContent(birturl, "href=", ">", 0)
-                    If zctitleGroups = "" Then
-                        zctitleGroups = GetContent(birturl, "href=", " ", 0)
+                If HrefStr = "" Then
+                    HrefStr = GetContent(ATag, "href=", ">", 0)
+                    If HrefStr = "" Then
+                        HrefStr = GetContent(ATag, "href=", " ", 0)
                     End If
                 End If
                 ' Removes "amp;" so "&amp;" in a query string becomes "&".
-                zctitleGroups = Replace(zctitleGroups, "amp;", "").Trim()
-                Dim filename As String = GetFileExtends(zctitleGroups)
+                HrefStr = Replace(HrefStr, "amp;", "").Trim()
+                Dim FileExt As String = GetFileExtends(HrefStr)
                 Dim FilterExtensions As String = ".png.bmp.jpg.jpeg.gif.doc.zip.rar.exe.mpg.mp3.rm.asf.avi.mpge.swf.pdf"
                 ' Chat links, mailto links, "#" and "/" are never collected.
-                If (InStr(zctitleGroups, "msnim:chat?") = 0) And
-                    (InStr(zctitleGroups, "mailto:") = 0) And
-                    (zctitleGroups <> "#") And
-                    (zctitleGroups <> "/") Then
-                    If filename <> "" Then
-                        If InStr(FilterExtensions & ".", "." & filename & ".") = 0 Then
+                If (InStr(HrefStr, "msnim:chat?") = 0) And
+                    (InStr(HrefStr, "mailto:") = 0) And
+                    (HrefStr <> "#") And
+                    (HrefStr <> "/") Then
+                    If FileExt <> "" Then
+                        If InStr(FilterExtensions & ".", "." & FileExt & ".") = 0 Then
                             If baseurl = "" Then
-                                zctitleGroups = FormatUrl(zctitleGroups, PageUrl)
+                                HrefStr = FormatUrl(HrefStr, PageUrl)
                             Else
-                                zctitleGroups = FormatUrl(zctitleGroups, baseurl)
+                                HrefStr = FormatUrl(HrefStr, baseurl)
                             End If
                             ' An empty FlagStr equals Nothing in VB, so it means no filter.
                             ' Otherwise the URL must contain FlagStr, compared case-sensitively.
                             If FlagStr <> Nothing Then
-                                If InStr(zctitleGroups, FlagStr) > 0 Then
-                                    If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
-                                        urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
-                                        returnhashtable.Add(zctitleGroups, zctitleGroups)
+                                If InStr(HrefStr, FlagStr) > 0 Then
+                                    If InStr(urlTemp, vbLf & HrefStr.ToLower & vbLf) = 0 Then
+                                        urlTemp = urlTemp & vbLf & HrefStr.ToLower & vbLf
+                                        returnhashtable.Add(HrefStr, HrefStr)
                                     End If
                                 End If
                             Else
-                                If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
-                                    urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
-                                    returnhashtable.Add(zctitleGroups, zctitleGroups)
+                                If InStr(urlTemp, vbLf & HrefStr.ToLower & vbLf) = 0 Then
+                                    urlTemp = urlTemp & vbLf & HrefStr.ToLower & vbLf
+                                    returnhashtable.Add(HrefStr, HrefStr)
                                 End If
                             End If
                         End If
                     Else
                         If baseurl = "" Then
-                            zctitleGroups = FormatUrl(zctitleGroups, PageUrl)
+                            HrefStr = FormatUrl(HrefStr, PageUrl)
                         Else
-                            zctitleGroups = FormatUrl(zctitleGroups, baseurl)
+                            HrefStr = FormatUrl(HrefStr, baseurl)
                         End If
                         If FlagStr <> Nothing Then
-                            If InStr(zctitleGroups, FlagStr) > 0 Then
-                                If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
-                                    urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
-                                    returnhashtable.Add(zctitleGroups, zctitleGroups)
+                            If InStr(HrefStr, FlagStr) > 0 Then
+                                If InStr(urlTemp, vbLf & HrefStr.ToLower & vbLf) = 0 Then
+                                    urlTemp = urlTemp & vbLf & HrefStr.ToLower & vbLf
+                                    returnhashtable.Add(HrefStr, HrefStr)
                                 End If
                             End If
                         Else
-                            If InStr(urlTemp, vbLf & zctitleGroups.ToLower & vbLf) = 0 Then
-                                urlTemp = urlTemp & vbLf & zctitleGroups.ToLower & vbLf
-                                returnhashtable.Add(zctitleGroups, zctitleGroups)
+                            If InStr(urlTemp, vbLf & HrefStr.ToLower & vbLf) = 0 Then
+                                urlTemp = urlTemp & vbLf & HrefStr.ToLower & vbLf
+                                returnhashtable.Add(HrefStr, HrefStr)
                             End If
                         End If
                     End If
@@ -436,21 +431,20 @@ Public Class SumGetCls
             ' Unlike GetHrefA, the tag must be closed by </a>, and <base href> is ignored.
             regextr = "<[A|a]\s+[^>]*(h|H)(r|R)(e|E)(f|F)=['""]{0,1}(?<url>[^""'<>]*)['""]{0,1}(|\s+[^>]*)>(?:(?:<[^<>]+>)*(?<title>[^<>]*)(?:<[^<>]+>)*)</[a|A]>"
             For Each m As Match In System.Text.RegularExpressions.Regex.Matches(tempHtml, regextr)
-                Dim birtitle, birturl As String
-                birtitle = m.Value
+                Dim birturl As String
                 birturl = m.Groups("url").Value.Trim
                 ' The value stored is the raw href, taken before "amp;" is removed and before
                 ' FormatUrl; the key is the resolved URL.
                 Dim TitleUrl = birturl
-                Dim filename As String = GetFileExtends(birturl)
+                Dim FileExt As String = GetFileExtends(birturl)
                 Dim FilterExtensions As String = ".png.bmp.jpg.jpeg.gif.doc.xls.txt.zip.rar.exe.mpg.mp3.rm.asf.avi.mpge.swf.pdf"
                 birturl = Replace(birturl, "amp;", "")
                 If (InStr(birturl, "msnim:chat?") = 0) And
                     (InStr(birturl, "mailto:") = 0) And
                     (birturl <> "#") And
                     (birturl <> "/") Then
-                    If filename <> "" Then
-                        If InStr(FilterExtensions & ".", "." & filename & ".") = 0 Then
+                    If FileExt <> "" Then
+                        If InStr(FilterExtensions & ".", "." & FileExt & ".") = 0 Then
                             birturl = FormatUrl(birturl, PageUrl)
                             If FlagStr <> Nothing Then
                                 If InStr(birturl, FlagStr) > 0 Then
@@ -655,11 +649,11 @@ Public Class SumGetCls
             If InStr(vbCrLf & tempstr, vbCrLf & birtemail & vbCrLf) <= 0 Then
                 birtemail = Replace(birtemail, "#", "@")
                 If InStr(birtemail, "@") > 0 Then
-                    Dim schzz As String = ".com|.ac|.net|.cn|.org|.edu|.gov|.biz|.cc|.info|.tv|.name|.其它|.hk|co.uk|.中国|.公司|.网络|.政务|.公益|.中國|.com.cn|.net.cn|.org.cn|.gov.cn|.edu.cn|.ac.cn|.bj.cn|.sh.cn|.tj.cn|.cq.cn|.he.cn|.sx.cn|.nm.cn|.ln.cn|.jl.cn|.hl.cn|.js.cn|.zj.cn|.ah.cn|.fj.cn|.jx.cn|.sd.cn|.ha.cn|.hb.cn|.hn.cn|.gd.cn|.gx.cn|.hi.cn|.sc.cn|.gz.cn|.yn.cn|.xz.cn|.sn.cn|.gs.cn|.qh.cn|.nx.cn|.xj.cn|.tw.cn|.hk.cn|.mo.cn|.其它.cn|.mil.cn|.政務|.網絡|.政务.cn|.公益.cn|.政務.中國|.公益.中國|.政务.中国|.公益.中国|.政務.cn|.政务.中國|.政務.中国|.com|.ad|.ae|.aero|.af|.ag|.ai|.al|.am|.an|.ao|.aq|.ar|.arpa|.as|.asia|.at|.au|.aw|.ax|.az|.ba|.bb|.bd|.be|.bf|.bg|.bh|.bi|.bj|.bm|.bn|.bo|.br|.bs|.bt|.bv|.bw|.by|.bz|.ca|.cat|.cd|.cf|.cg|.ch|.ci|.ck|.cl|.cm|.co|.coop|.cr|.cu|.cv|.cx|.cy|.cz|.de|.dj|.dk|.dm|.do|.dz|.ec|.ee|.eg|.er|.es|.et|.eu|.fi|.fj|.fk|.fm|.fo|.fr|.ga|.gb|.gd|.ge|.gf|.gg|.gh|.gi|.gl|.gm|.gn|.gp|.gq|.gr|.gs|.gt|.gu|.gw|.gy|.hm|.hn|.hr|.ht|.hu|.id|.ie|.il|.im|.in|.int|.io|.iq|.ir|.is|.it|.je|.jm|.jo|.jobs|.jp|.ke|.kg|.kh|.ki|.km|.kn|.kp|.kr|.kw|.ky|.kz|.la|.lb|.lc|.li|.lk|.lr|.ls|.lt|.lu|.lv|.ly|.ma|.mc|.md|.me|.mg|.mh|.mil|.mk|.ml|.mm|.mn|.mo|.mobi|.mp|.mq|.mr|.ms|.mt|.mu|.museum|.mv|.mw|.mx|.my|.mz|.na|.nc|.ne|.nf|.ng|.ni|.nl|.no|.np|.nr|.nu|.nz|.om|.pa|.pe|.pf|.pg|.ph|.pk|.pl|.pm|.pn|.pr|.pro|.ps|.pt|.pw|.py|.qa|.re|.ro|.rs|.ru|.rw|.sa|.sb|.sc|.sd|.se|.sg|.sh|.si|.sj|.sk|.sl|.sm|.sn|.so|.sr|.st|.su|.sv|.sy|.sz|.tc|.td|.tel|.tf|.tg|.th|.tj|.tk|.tl|.tm|.tn|.to|.tp|.tr|.travel|.tt|.tw|.tz|.ua|.ug|.uk|.us|.uy|.uz|.va|.vc|.ve|.vg|.vi|.vn|.vu|.wf|.ws|.ye|.yt|.za|.zm|.zw|.com.hk|.com.tw|.com.sg|.com.au"
+                    Dim MailSuffixes As String = ".com|.ac|.net|.cn|.org|.edu|.gov|.biz|.cc|.info|.tv|.name|.其它|.hk|co.uk|.中国|.公司|.网络|.政务|.公益|.中國|.com.cn|.net.cn|.org.cn|.gov.cn|.edu.cn|.ac.cn|.bj.cn|.sh.cn|.tj.cn|.cq.cn|.he.cn|.sx.cn|.nm.cn|.ln.cn|.jl.cn|.hl.cn|.js.cn|.zj.cn|.ah.cn|.fj.cn|.jx.cn|.sd.cn|.ha.cn|.hb.cn|.hn.cn|.gd.cn|.gx.cn|.hi.cn|.sc.cn|.gz.cn|.yn.cn|.xz.cn|.sn.cn|.gs.cn|.qh.cn|.nx.cn|.xj.cn|.tw.cn|.hk.cn|.mo.cn|.其它.cn|.mil.cn|.政務|.網絡|.政务.cn|.公益.cn|.政務.中國|.公益.中國|.政务.中国|.公益.中国|.政務.cn|.政务.中國|.政務.中国|.com|.ad|.ae|.aero|.af|.ag|.ai|.al|.am|.an|.ao|.aq|.ar|.arpa|.as|.asia|.at|.au|.aw|.ax|.az|.ba|.bb|.bd|.be|.bf|.bg|.bh|.bi|.bj|.bm|.bn|.bo|.br|.bs|.bt|.bv|.bw|.by|.bz|.ca|.cat|.cd|.cf|.cg|.ch|.ci|.ck|.cl|.cm|.co|.coop|.cr|.cu|.cv|.cx|.cy|.cz|.de|.dj|.dk|.dm|.do|.dz|.ec|.ee|.eg|.er|.es|.et|.eu|.fi|.fj|.fk|.fm|.fo|.fr|.ga|.gb|.gd|.ge|.gf|.gg|.gh|.gi|.gl|.gm|.gn|.gp|.gq|.gr|.gs|.gt|.gu|.gw|.gy|.hm|.hn|.hr|.ht|.hu|.id|.ie|.il|.im|.in|.int|.io|.iq|.ir|.is|.it|.je|.jm|.jo|.jobs|.jp|.ke|.kg|.kh|.ki|.km|.kn|.kp|.kr|.kw|.ky|.kz|.la|.lb|.lc|.li|.lk|.lr|.ls|.lt|.lu|.lv|.ly|.ma|.mc|.md|.me|.mg|.mh|.mil|.mk|.ml|.mm|.mn|.mo|.mobi|.mp|.mq|.mr|.ms|.mt|.mu|.museum|.mv|.mw|.mx|.my|.mz|.na|.nc|.ne|.nf|.ng|.ni|.nl|.no|.np|.nr|.nu|.nz|.om|.pa|.pe|.pf|.pg|.ph|.pk|.pl|.pm|.pn|.pr|.pro|.ps|.pt|.pw|.py|.qa|.re|.ro|.rs|.ru|.rw|.sa|.sb|.sc|.sd|.se|.sg|.sh|.si|.sj|.sk|.sl|.sm|.sn|.so|.sr|.st|.su|.sv|.sy|.sz|.tc|.td|.tel|.tf|.tg|.th|.tj|.tk|.tl|.tm|.tn|.to|.tp|.tr|.travel|.tt|.tw|.tz|.ua|.ug|.uk|.us|.uy|.uz|.va|.vc|.ve|.vg|.vi|.vn|.vu|.wf|.ws|.ye|.yt|.za|.zm|.zw|.com.hk|.com.tw|.com.sg|.com.au"
                     Dim mailExtends As String = GetFileExtends(birtemail)
                     ' The part after the last "." is looked up as a substring of the suffix list,
                     ' so "com" passes and so does a fragment such as "co".
-                    If InStr(schzz, mailExtends) > 0 Then
+                    If InStr(MailSuffixes, mailExtends) > 0 Then
                         tempstr = tempstr & birtemail & vbCrLf
                     End If
                 End If
@@ -694,8 +688,7 @@ Public Class SumGetCls
         Dim tempstr As String = HtmlCode
         ' Only CJK Unified Ideographs U+4E00 to U+9FA5 are removed; full-width punctuation stays.
         Dim regextr As String = "[\u4e00-\u9fa5]"
-        Dim s As String = regextr
-        For Each m As Match In System.Text.RegularExpressions.Regex.Matches(HtmlCode, s)
+        For Each m As Match In System.Text.RegularExpressions.Regex.Matches(HtmlCode, regextr)
             tempstr = Replace(tempstr, m.Value, "")
         Next
         Return tempstr
