@@ -37,8 +37,7 @@ Public Class Cls_Data
             Dim adapter As New System.Data.OleDb.OleDbDataAdapter(strSql, connection)
             Dim ds As New DataSet
             adapter.Fill(ds, _TableName)
-            Dim myDt As New DataTable
-            myDt = ds.Tables(_TableName)
+            Dim myDt As DataTable = ds.Tables(_TableName)
             ds.Dispose()
             adapter.Dispose()
             connection.Close()

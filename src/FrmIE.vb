@@ -54,7 +54,7 @@ Public Class FrmIE
     End Sub
 
     Private Sub WebBrowser1_StatusTextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles WebBrowser1.StatusTextChanged
-        Txtbar.Text = WebBrowser1.StatusText.ToString
+        Txtbar.Text = WebBrowser1.StatusText
 
     End Sub
 

@@ -38,13 +38,12 @@ Public Class FrmOpenWeb
         If InStr(Str, "该用户不存在或已注销") > 0 Then
             ' Stopped here and restarted by DocumentCompleted once the fallback page loads.
             Timer1.Enabled = False
-            Dim SumGet1 As New SumGetCls()
             Dim CompurlStr As String = ""
             If InStr(Me.MemberType1, "诚信通") > 0 Then
                 CompurlStr = "http://" & Me.AlibabaID1 & ".cn.alibaba.com"
             End If
             Dim targetUrl1 As String = ""
-            Dim targetUrlCode1 = SumGet1.GetPageCode(CompurlStr, "Default", 120000, False, "", 0, "", "", "", Nothing)
+            Dim targetUrlCode1 = SumGet.GetPageCode(CompurlStr, "Default", 120000, False, "", 0, "", "", "", Nothing)
             ' The company page is searched for a link to the member's profile page.
             targetUrl1 = SumGet.GetRegValue(targetUrlCode1, "http://profile.china.alibaba.com/user/.*.html")
             WebBrowser1.Navigate(targetUrl1)

@@ -48,7 +48,7 @@ Public Class FrmSaveData
     End Sub
     Private TitleStr As String '保存选中标题.
     Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
-        Dim Flieth As String = ""
+        Dim FilePath As String = ""
         Using Sf As New SaveFileDialog
             Sf.Title = "数据导出..."
             Sf.FileName = "默认名称"
@@ -65,11 +65,11 @@ Public Class FrmSaveData
             End If
 
             If Sf.ShowDialog = Windows.Forms.DialogResult.OK Then
-                Flieth = Sf.FileName
+                FilePath = Sf.FileName
             End If
         End Using
         ' A cancelled dialog leaves the path empty, and SaveGoa then refuses to export.
-        SavePath.Text = Flieth
+        SavePath.Text = FilePath
     End Sub
 
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click

@@ -53,7 +53,7 @@ Public Class FrmTimer
     ''' <summary>
     ''' The date and time inputs are usable only while the timed run option is selected.
     ''' </summary>
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimesRun.CheckedChanged
+    Private Sub TimesRun_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimesRun.CheckedChanged
         DateTime_Day.Enabled = TimesRun.Checked
         DateTime_Hours.Enabled = TimesRun.Checked
         DateTime_Minutes.Enabled = TimesRun.Checked

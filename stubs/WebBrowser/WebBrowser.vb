@@ -46,7 +46,7 @@ Namespace Global.System.Windows.Forms
         End Sub
 
         Private Sub Fetched(ByVal UiThread As Threading.SynchronizationContext, ByVal Number As Integer, ByVal urlString As String)
-            Dim Address As Uri = Nothing, Body As Byte() = {}, CharSet As String = "", Status As String = "完成"
+            Dim Address As Uri = Nothing, Body As Byte() = {}, ContentType As String = "", Status As String = "完成"
             Try
                 Address = New Uri(urlString)
                 Dim Request As WebRequest = WebRequest.Create(Address)
@@ -62,19 +62,19 @@ Namespace Global.System.Windows.Forms
                 Response.GetResponseStream().CopyTo(Buffer)
                 Response.Close()
                 Address = Response.ResponseUri
-                CharSet = Response.ContentType
+                ContentType = Response.ContentType
                 Body = Buffer.ToArray()
             Catch ex As Exception
                 Status = ex.Message
                 Body = Encoding.UTF8.GetBytes(ex.Message)
             End Try
-            UiThread.Post(Sub() Loaded(Number, Address, Body, CharSet, Status), Nothing)
+            UiThread.Post(Sub() Loaded(Number, Address, Body, ContentType, Status), Nothing)
         End Sub
 
-        Private Sub Loaded(ByVal Number As Integer, ByVal Address As Uri, ByVal Body As Byte(), ByVal CharSet As String, ByVal Status As String)
+        Private Sub Loaded(ByVal Number As Integer, ByVal Address As Uri, ByVal Body As Byte(), ByVal ContentType As String, ByVal Status As String)
             If IsDisposed OrElse Number <> Loads Then Return
             ' The charset comes from the Content-Type header, else from the page's meta tag.
-            Dim Found As Match = Regex.Match(CharSet & Encoding.ASCII.GetString(Body, 0, Math.Min(Body.Length, 2048)), "charset=[""']?([\w-]+)", RegexOptions.IgnoreCase)
+            Dim Found As Match = Regex.Match(ContentType & Encoding.ASCII.GetString(Body, 0, Math.Min(Body.Length, 2048)), "charset=[""']?([\w-]+)", RegexOptions.IgnoreCase)
             Dim Decoder As Encoding = Encoding.UTF8
             If Found.Success Then
                 Try
