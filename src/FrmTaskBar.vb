@@ -172,8 +172,8 @@ Public Class FrmTaskBar
             IfGetCompany = "是"
             '添加到任务管理列表
             Dim lvt As ListViewItem = FrmSetup.Lv_List.Items.Add(TaskTitle2, 0)
-            ' Column order is count, 0, 0, time, company info (是/否), title, database path. Code elsewhere
-            ' reads the path back as index 7, so keep this order.
+            ' Column order is count, 0, 0, time, company info (是/否), title, database path. Code
+            ' elsewhere reads the path back as index 7, so keep this order.
             lvt.SubItems.AddRange(New String() {T_Infos, 0, 0, "00:00:00", IfGetCompany, TaskTitle2, TaskDb})
             lvt.SubItems.Add(SoURL1)
             lvt.SubItems.Add("True")
